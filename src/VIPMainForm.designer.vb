@@ -1,0 +1,57 @@
+Partial Public Class VIPMainForm
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents groupDistNorm As System.Windows.Forms.GroupBox
+    Friend WithEvents OptionNorm2 As System.Windows.Forms.RadioButton
+    Friend WithEvents OptionNorm1 As System.Windows.Forms.RadioButton
+    Friend WithEvents OptionNorm0 As System.Windows.Forms.RadioButton
+    Friend WithEvents TextTitle As System.Windows.Forms.TextBox
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents SaveFileDialog1 As System.Windows.Forms.SaveFileDialog
+    Friend WithEvents Timer1 As System.Windows.Forms.Timer
+    Friend WithEvents buttonOptimalDisplay As System.Windows.Forms.Button
+    Friend WithEvents mnuL3 As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuL4B As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuL8 As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuL8FX As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuL12PD As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuL20 As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuL28 As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuL50 As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuL75 As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuL100 As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuL125A As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuL125B As System.Windows.Forms.MenuItem
+    Friend WithEvents groupOptConst As System.Windows.Forms.GroupBox
+    Friend WithEvents buttonConstraints As System.Windows.Forms.Button
+    Friend WithEvents buttonBoundary As System.Windows.Forms.Button
+    Friend WithEvents groupOptCtrl As System.Windows.Forms.GroupBox
+    Friend WithEvents labelAds As System.Windows.Forms.Label
+    Friend WithEvents GroupBanner As System.Windows.Forms.GroupBox
+    Friend WithEvents Timer2 As System.Windows.Forms.Timer
+    Friend WithEvents MenuItem2 As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuResetDefaultSize As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuGenerateAspectRatio As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem5 As System.Windows.Forms.MenuItem
+    Friend WithEvents toolTipMain As System.Windows.Forms.ToolTip
+    Friend WithEvents groupOptimizationDetails As System.Windows.Forms.GroupBox
+    Friend WithEvents pictureBanner As System.Windows.Forms.PictureBox
+    Friend WithEvents textEnclosingAR As System.Windows.Forms.Label
+    Friend WithEvents textEnclosingWidth As System.Windows.Forms.Label
+    Friend WithEvents textEnclosingLength As System.Windows.Forms.Label
+    Friend WithEvents textEnclosingArea As System.Windows.Forms.Label
+    Friend WithEvents textOptimizedCost As System.Windows.Forms.Label
+    Friend WithEvents labelEnclosingAR As System.Windows.Forms.Label
+    Friend WithEvents labelEnclosingWidth As System.Windows.Forms.Label
+    Friend WithEvents labelEnclosingLength As System.Windows.Forms.Label
+    Friend WithEvents labelEnclosingArea As System.Windows.Forms.Label
+    Friend WithEvents labelOptimizedCost As System.Windows.Forms.Label
+    Friend WithEvents textOptimizedGridSize As System.Windows.Forms.TextBox
+    Friend WithEvents buttonClose As System.Windows.Forms.Button
+    Friend WithEvents pictureOptimized As System.Windows.Forms.PictureBox
+    Friend WithEvents groupOptimizationLayout As System.Windows.Forms.GroupBox
+    Friend WithEvents ButtonResetDefaultSize As System.Windows.Forms.Button
+    Friend WithEvents ButtonCreate As System.Windows.Forms.Button
+    Friend WithEvents labelOptimizedGrid As System.Windows.Forms.Label
+    Friend WithEvents DataGridView1 As System.Windows.Forms.DataGridView
+End Class
