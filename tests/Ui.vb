@@ -1,0 +1,100 @@
+Imports System.Reflection
+Imports System.Threading
+
+''' <summary>
+''' Runs test code on one thread with a message loop, where all the program's forms live, and
+''' answers the modal forms that the code opens: a Windows Forms timer finds the newest one and
+''' gives it the next queued answer, recording the text of each message box.
+''' </summary>
+Public Module Ui
+    ''' <summary>
+    ''' A DialogResult answers a message box with that button, a String answers a file or folder
+    ''' dialog with that path, an Action(Of Form) drives one of the program's dialogs. A modal form
+    ''' with no answer left is closed.
+    ''' </summary>
+    Public ReadOnly Answers As New Queue(Of Object)
+    Public ReadOnly Messages As New List(Of String)
+    Private Owner As Control
+    Private ReadOnly Busy As New HashSet(Of Form)
+    Private Const Hidden As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic
+
+    Public Sub Run(ByVal body As Action)
+        If Owner Is Nothing Then
+            Dim ready As New ManualResetEvent(False)
+            Dim t As New Thread(Sub()
+                                    Owner = New Control()
+                                    Owner.CreateControl()
+                                    Dim ticker As New System.Windows.Forms.Timer With {.Interval = 150}
+                                    AddHandler ticker.Tick, AddressOf Answer
+                                    ticker.Start()
+                                    ready.Set()
+                                    Application.Run()
+                                End Sub)
+            AddHandler AppDomain.CurrentDomain.ProcessExit, Sub() Owner.Invoke(New MethodInvoker(AddressOf Quit))
+            t.IsBackground = True
+            t.SetApartmentState(ApartmentState.STA)
+            t.Start()
+            ready.WaitOne()
+        End If
+        Dim err As Exception = Nothing
+        Owner.Invoke(New MethodInvoker(Sub()
+                                           Answers.Clear()
+                                           Messages.Clear()
+                                           Try
+                                               body()
+                                           Catch ex As Exception
+                                               err = ex
+                                           End Try
+                                       End Sub))
+        If err IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(err).Throw()
+    End Sub
+
+    ''' <summary>Disposes the forms on their own thread before the process ends.</summary>
+    Private Sub Quit()
+        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
+            f.Dispose()
+        Next
+        Application.ExitThread()
+    End Sub
+
+    Private Sub Answer(ByVal sender As Object, ByVal e As EventArgs)
+        Dim f As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(x) x.Visible AndAlso x.Modal AndAlso Not Busy.Contains(x))
+        If f Is Nothing Then Return
+        Dim a As Object = If(Answers.Count > 0, Answers.Dequeue(), Nothing)
+        Busy.Add(f)
+        Try
+            Dim box As FieldInfo = f.GetType().GetField("msgbox_text", Hidden)
+            Dim owner As FieldInfo = f.GetType().GetField("owner", Hidden)
+            If box IsNot Nothing Then
+                Messages.Add(CStr(box.GetValue(f)))
+                Dim buttons As Button() = f.GetType().GetField("buttons", Hidden).GetValue(f)
+                Dim b As Button = buttons.FirstOrDefault(Function(x) x IsNot Nothing AndAlso a IsNot Nothing AndAlso x.Text.Replace("&", "") = a.ToString())
+                If b Is Nothing Then b = buttons.First(Function(x) x IsNot Nothing)
+                b.PerformClick()
+            ElseIf owner IsNot Nothing And TypeOf a Is String Then
+                Dim dialog As Object = owner.GetValue(f)
+                If TypeOf dialog Is FolderBrowserDialog Then
+                    CType(dialog, FolderBrowserDialog).SelectedPath = a
+                    CType(GetType(FolderBrowserDialog).GetField("okButton", Hidden).GetValue(dialog), Button).PerformClick()
+                Else
+                    CType(GetType(FileDialog).GetField("fileNameComboBox", Hidden).GetValue(dialog), ComboBox).Text = a
+                    CType(GetType(FileDialog).GetField("openSaveButton", Hidden).GetValue(dialog), Button).PerformClick()
+                End If
+            ElseIf TypeOf a Is Action(Of Form) Then
+                CType(a, Action(Of Form))(f)
+            Else
+                f.Close()
+            End If
+        Finally
+            Busy.Remove(f)
+        End Try
+    End Sub
+
+    ''' <summary>The main window as My.MyApplication creates it, shown once.</summary>
+    Public Function MainForm() As VIPMILAVEL.VIPMainForm
+        Dim f As VIPMILAVEL.VIPMainForm = VIPMILAVEL.My.MyProject.Forms.VIPMainForm
+        If Not f.Visible Then f.Show()
+        Application.DoEvents()
+        Return f
+    End Function
+End Module
