@@ -264,14 +264,14 @@ Module RALBEVOCore
 
     ''' <summary>
     ''' Returns the text before the first backslash of the current directory, e.g. "C:" from
-    ''' "C:\Work".
+    ''' "C:\Work", or "" where the folder has no backslash.
     ''' </summary>
     Public Function CurrentDrive() As String
 
         Dim I As String
         I = CurDir()
         Dim Pos As Integer = InStr(1, I, "\", CompareMethod.Text) - 1
-        I = Left(I, Pos)
+        I = Left(I, Math.Max(Pos, 0))
         Return I
 
     End Function

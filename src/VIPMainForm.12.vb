@@ -477,7 +477,8 @@ Partial Public Class VIPMainForm
                 Call LoadDataGridRowXYCENDIM(I)
             Next I
         End If
-        DataGridView1.Rows(DataGridView1.CurrentRow.Index).Selected = False
+        ' Under Mono a grid filled from code has no current row until a cell is clicked.
+        If DataGridView1.CurrentRow IsNot Nothing Then DataGridView1.Rows(DataGridView1.CurrentRow.Index).Selected = False
         groupOptimizationDetails.Visible = True
         groupOptimizationLayout.Visible = True
         groupModuleGraphicDisplay.Visible = False

@@ -4,6 +4,9 @@ Public Class StartTests
     <Fact>
     Public Sub MainWindowStartsWithAnEmptyTemporaryProject()
         Ui.Run(Sub()
+                   ' a fresh main window, whatever the tests before this one did with it
+                   VIPMILAVEL.My.MyProject.Forms.VIPMainForm = Nothing
+                   VIPMILAVEL.RALBEVOCore.Nblocks = 0
                    Dim app As New VIPMILAVEL.My.MyApplication()
                    Dim create As MethodInfo = app.GetType().GetMethod("OnCreateMainForm", BindingFlags.Instance Or BindingFlags.NonPublic)
                    create.Invoke(app, Nothing)
