@@ -32,4 +32,29 @@ Public Class OptimizeTests
                    Next
                End Sub)
     End Sub
+
+    <Fact>
+    Public Sub AProblemTheTrialDoesNotCoverGetsTheLicenceMessage()
+        Ui.Run(Sub()
+                   Dim f = Ui.NewProject()
+                   f.mnuL20.PerformClick()
+                   f.FinishButton.PerformClick()
+                   Assert.Contains("needs a license", Assert.Single(Ui.Messages))
+                   Assert.False(f.groupOptimizationLayout.Visible)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub AnEngineErrorHeaderGetsItsMessage()
+        Ui.Run(Sub()
+                   Dim f = Ui.NewProject()
+                   f.mnuL8FX.PerformClick()
+                   ' anchored module 8 put onto anchored module 1
+                   RALBEVOCore.BlocksDat(8, 1) = RALBEVOCore.BlocksDat(1, 1)
+                   RALBEVOCore.BlocksDat(8, 2) = RALBEVOCore.BlocksDat(1, 2)
+                   f.FinishButton.PerformClick()
+                   Assert.Contains("overlaps with an anchored module", Assert.Single(Ui.Messages))
+                   Assert.False(RALBEVOCore.PlotFileOK)
+               End Sub)
+    End Sub
 End Class

@@ -22,6 +22,8 @@ Public Module Ui
         If Owner Is Nothing Then
             Dim ready As New ManualResetEvent(False)
             Dim t As New Thread(Sub()
+                                    ' the pointer of the virtual display is kept off the forms
+                                    Cursor.Position = New Drawing.Point(0, 0)
                                     Owner = New Control()
                                     Owner.CreateControl()
                                     Dim ticker As New System.Windows.Forms.Timer With {.Interval = 150}
@@ -30,7 +32,7 @@ Public Module Ui
                                     ready.Set()
                                     Application.Run()
                                 End Sub)
-            AddHandler AppDomain.CurrentDomain.ProcessExit, Sub() Owner.Invoke(New MethodInvoker(AddressOf Quit))
+            AddHandler AppDomain.CurrentDomain.ProcessExit, Sub() Owner.BeginInvoke(New MethodInvoker(AddressOf Quit)).AsyncWaitHandle.WaitOne(5000)
             t.IsBackground = True
             t.SetApartmentState(ApartmentState.STA)
             t.Start()
@@ -89,6 +91,16 @@ Public Module Ui
             Busy.Remove(f)
         End Try
     End Sub
+
+    ''' <summary>The main window with a new empty project, as File > New leaves it.</summary>
+    Public Function NewProject() As VIPMILAVEL.VIPMainForm
+        Dim f As VIPMILAVEL.VIPMainForm = MainForm()
+        Answers.Enqueue("No")
+        f.mnuNew.PerformClick()
+        Answers.Clear()
+        Messages.Clear()
+        Return f
+    End Function
 
     ''' <summary>The main window as My.MyApplication creates it, shown once.</summary>
     Public Function MainForm() As VIPMILAVEL.VIPMainForm
