@@ -66,7 +66,7 @@ Partial Public Class VIPMainForm
                 ' and each row is 40 units lower.
                 e.Graphics.DrawString(I, MyFont, myBrush, LocX, LocY + 20 + 40 * (I - PageLimit * prCount))
                 ' Column 16 is 0 for Hard. Column 17 is 0 for Movable. Column 13 is 0 for Fixed
-                ' orientation and is also printed as AR-Set.
+                ' orientation.
                 If BlocksDat(I, 16) = 0.0 Then
                     e.Graphics.DrawString("Hard", MyFont, myBrush, LocX + 42, LocY + 20 + 40 * (I - PageLimit * prCount))
                 Else
@@ -85,14 +85,14 @@ Partial Public Class VIPMainForm
                     e.Graphics.DrawString("Variable", MyFont, myBrush, LocX + 190, LocY + 20 + 40 * (I - PageLimit * prCount))
                 End If
 
-                e.Graphics.DrawString(Math.Round(BlocksDat(I, 6), 3), MyFont, myBrush, LocX + 270, LocY + 20 + 40 * (I - PageLimit * prCount))
-                e.Graphics.DrawString(Math.Round(BlocksDat(I, 7), 3), MyFont, myBrush, LocX + 330, LocY + 20 + 40 * (I - PageLimit * prCount))
-                e.Graphics.DrawString(Math.Round(BlocksDat(I, 8), 3), MyFont, myBrush, LocX + 385, LocY + 20 + 40 * (I - PageLimit * prCount))
-                e.Graphics.DrawString(Math.Round(BlocksDat(I, 9), 3), MyFont, myBrush, LocX + 440, LocY + 20 + 40 * (I - PageLimit * prCount))
-                e.Graphics.DrawString(Math.Round(BlocksDat(I, 10), 3), MyFont, myBrush, LocX + 495, LocY + 20 + 40 * (I - PageLimit * prCount))
-                e.Graphics.DrawString(Math.Round(BlocksDat(I, 11), 3), MyFont, myBrush, LocX + 555, LocY + 20 + 40 * (I - PageLimit * prCount))
-                e.Graphics.DrawString(Math.Round(BlocksDat(I, 12), 3), MyFont, myBrush, LocX + 630, LocY + 20 + 40 * (I - PageLimit * prCount))
-                e.Graphics.DrawString(Math.Round(BlocksDat(I, 13), 3), MyFont, myBrush, LocX + 695, LocY + 20 + 40 * (I - PageLimit * prCount))
+                e.Graphics.DrawString(Math.Round(BlocksDat(I, 9), 3), MyFont, myBrush, LocX + 270, LocY + 20 + 40 * (I - PageLimit * prCount))
+                e.Graphics.DrawString(Math.Round(BlocksDat(I, 3), 3), MyFont, myBrush, LocX + 330, LocY + 20 + 40 * (I - PageLimit * prCount))
+                e.Graphics.DrawString(Math.Round(BlocksDat(I, 4), 3), MyFont, myBrush, LocX + 385, LocY + 20 + 40 * (I - PageLimit * prCount))
+                e.Graphics.DrawString(Math.Round(BlocksDat(I, 1), 3), MyFont, myBrush, LocX + 440, LocY + 20 + 40 * (I - PageLimit * prCount))
+                e.Graphics.DrawString(Math.Round(BlocksDat(I, 2), 3), MyFont, myBrush, LocX + 495, LocY + 20 + 40 * (I - PageLimit * prCount))
+                e.Graphics.DrawString(Math.Round(BlocksDat(I, 10), 3), MyFont, myBrush, LocX + 555, LocY + 20 + 40 * (I - PageLimit * prCount))
+                e.Graphics.DrawString(Math.Round(BlocksDat(I, 11), 3), MyFont, myBrush, LocX + 630, LocY + 20 + 40 * (I - PageLimit * prCount))
+                e.Graphics.DrawString(Math.Round(BlocksDat(I, 12), 3), MyFont, myBrush, LocX + 695, LocY + 20 + 40 * (I - PageLimit * prCount))
                 ' Stops at the last block, so the final page can hold fewer than PageLimit rows.
                 If (I >= Nblocks) Then Exit For
             Next I
