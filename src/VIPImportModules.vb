@@ -133,7 +133,7 @@ Public Class VIPImportModules
         End If
         FileClose(1)
         MsgBox("All modules have been imported.")
-        Me.Dispose()
+        Me.Close()
         Exit Sub
 
 HandlError:

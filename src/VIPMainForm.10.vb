@@ -248,7 +248,8 @@ Partial Public Class VIPMainForm
         PictureBox1.Invalidate()
     End Sub
     Private Sub mnuExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuExit.Click
-        End
+        ' Closing goes through VIPMainForm_FormClosing, which asks to save a changed project.
+        Me.Close()
     End Sub
     Private Sub mnuSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButtonSave.Click, mnuSave.Click
         menuSave()

@@ -4,6 +4,7 @@ Partial Public Class VIPMainForm
     Private Sub OpenVIPFile()
         Dim I, J As Short
         Dim InputString1 As String
+        On Error GoTo NotAProjectFile
         ToolStripProgressBar1.Value = 0
         buttonDelete.Enabled = True
         FileStatus = Dir(FileInVIP, FileAttribute.Directory)
@@ -187,6 +188,16 @@ Partial Public Class VIPMainForm
         FileClose(1)
         ProjectSaved = True
 ErrorMessage:
+        Exit Sub
+NotAProjectFile:
+        ' A file that does not read as a project ends here, as RejectVIPFile ends one of the
+        ' newer format.
+        FileClose(1)
+        PictureBox1.Cursor = Cursors.SizeAll
+        Cursor = Cursors.Default
+        ToolStripProgressBar1.Value = 0
+        MsgBox("Input data file: " & FileInVIP & " is not a valid project file.")
+        FileOpenError = True
     End Sub
 
     Sub DrawModule()

@@ -8,14 +8,15 @@ Imports System.Threading
 ''' </summary>
 Public Module Ui
     ''' <summary>
-    ''' A DialogResult answers a message box with that button, a String answers a file or folder
-    ''' dialog with that path, an Action(Of Form) drives one of the program's dialogs. A modal form
-    ''' with no answer left is closed.
+    ''' A String that names a button answers a message box with it, another String answers a file
+    ''' or folder dialog with that path, an Action(Of Form) drives one of the program's dialogs.
+    ''' A message box with no answer left gets its first button, any other modal form is closed.
     ''' </summary>
     Public ReadOnly Answers As New Queue(Of Object)
     Public ReadOnly Messages As New List(Of String)
     Private Owner As Control
     Private ReadOnly Busy As New HashSet(Of Form)
+    Private Failure As Exception
     Private Const Hidden As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic
 
     Public Sub Run(ByVal body As Action)
@@ -42,11 +43,13 @@ Public Module Ui
         Owner.Invoke(New MethodInvoker(Sub()
                                            Answers.Clear()
                                            Messages.Clear()
+                                           Failure = Nothing
                                            Try
                                                body()
                                            Catch ex As Exception
                                                err = ex
                                            End Try
+                                           If err Is Nothing Then err = Failure
                                        End Sub))
         If err IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(err).Throw()
     End Sub
@@ -64,32 +67,43 @@ Public Module Ui
         If f Is Nothing Then Return
         Dim a As Object = If(Answers.Count > 0, Answers.Dequeue(), Nothing)
         Busy.Add(f)
-        Try
-            Dim box As FieldInfo = f.GetType().GetField("msgbox_text", Hidden)
-            Dim owner As FieldInfo = f.GetType().GetField("owner", Hidden)
-            If box IsNot Nothing Then
-                Messages.Add(CStr(box.GetValue(f)))
-                Dim buttons As Button() = f.GetType().GetField("buttons", Hidden).GetValue(f)
-                Dim b As Button = buttons.FirstOrDefault(Function(x) x IsNot Nothing AndAlso a IsNot Nothing AndAlso x.Text.Replace("&", "") = a.ToString())
-                If b Is Nothing Then b = buttons.First(Function(x) x IsNot Nothing)
-                b.PerformClick()
-            ElseIf owner IsNot Nothing And TypeOf a Is String Then
-                Dim dialog As Object = owner.GetValue(f)
-                If TypeOf dialog Is FolderBrowserDialog Then
-                    CType(dialog, FolderBrowserDialog).SelectedPath = a
-                    CType(GetType(FolderBrowserDialog).GetField("okButton", Hidden).GetValue(dialog), Button).PerformClick()
-                Else
-                    CType(GetType(FileDialog).GetField("fileNameComboBox", Hidden).GetValue(dialog), ComboBox).Text = a
-                    CType(GetType(FileDialog).GetField("openSaveButton", Hidden).GetValue(dialog), Button).PerformClick()
-                End If
-            ElseIf TypeOf a Is Action(Of Form) Then
-                CType(a, Action(Of Form))(f)
+        ' The answer runs from the message loop, not inside this tick, so that the timer ticks
+        ' again and answers the dialogs that the answer itself opens.
+        f.BeginInvoke(New MethodInvoker(Sub()
+                                            Try
+                                                Reply(f, a)
+                                            Catch ex As Exception
+                                                If Failure Is Nothing Then Failure = ex
+                                                f.Close()
+                                            Finally
+                                                Busy.Remove(f)
+                                            End Try
+                                        End Sub))
+    End Sub
+
+    Private Sub Reply(ByVal f As Form, ByVal a As Object)
+        Dim box As FieldInfo = f.GetType().GetField("msgbox_text", Hidden)
+        Dim owner As FieldInfo = f.GetType().GetField("owner", Hidden)
+        If box IsNot Nothing Then
+            Messages.Add(CStr(box.GetValue(f)))
+            Dim buttons As Button() = f.GetType().GetField("buttons", Hidden).GetValue(f)
+            Dim b As Button = buttons.FirstOrDefault(Function(x) x IsNot Nothing AndAlso a IsNot Nothing AndAlso x.Text.Replace("&", "") = a.ToString())
+            If b Is Nothing Then b = buttons.First(Function(x) x IsNot Nothing)
+            b.PerformClick()
+        ElseIf owner IsNot Nothing And TypeOf a Is String Then
+            Dim dialog As Object = owner.GetValue(f)
+            If TypeOf dialog Is FolderBrowserDialog Then
+                CType(dialog, FolderBrowserDialog).SelectedPath = a
+                CType(GetType(FolderBrowserDialog).GetField("okButton", Hidden).GetValue(dialog), Button).PerformClick()
             Else
-                f.Close()
+                CType(GetType(FileDialog).GetField("fileNameComboBox", Hidden).GetValue(dialog), ComboBox).Text = a
+                CType(GetType(FileDialog).GetField("openSaveButton", Hidden).GetValue(dialog), Button).PerformClick()
             End If
-        Finally
-            Busy.Remove(f)
-        End Try
+        ElseIf TypeOf a Is Action(Of Form) Then
+            CType(a, Action(Of Form))(f)
+        Else
+            f.Close()
+        End If
     End Sub
 
     ''' <summary>The main window with a new empty project, as File > New leaves it.</summary>

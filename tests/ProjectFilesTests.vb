@@ -1,0 +1,169 @@
+Imports VIPMILAVEL
+
+Public Class ProjectFilesTests
+    Private Shared ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "vip-projects")
+
+    ''' <summary>A new unsaved project of three modules from the default preferences.</summary>
+    Private Shared Function ThreeModules() As VIPMainForm
+        Dim f = Ui.NewProject()
+        Directory.CreateDirectory(Folder)
+        For i = 1 To 3
+            f.ButtonCreate.PerformClick()
+        Next
+        Return f
+    End Function
+
+    Private Shared Function SaveAs(ByVal f As VIPMainForm, ByVal name As String) As String
+        Dim file = Path.Combine(Folder, name)
+        IO.File.Delete(file)
+        Ui.Answers.Enqueue(file)
+        f.mnuSaveAs.PerformClick()
+        Return file
+    End Function
+
+    <Fact>
+    Public Sub NewAsksToSaveAChangedProjectAndCancelKeepsIt()
+        Ui.Run(Sub()
+                   Dim f = ThreeModules()
+                   Ui.Answers.Enqueue("Cancel")
+                   f.mnuNew.PerformClick()
+                   Assert.Equal("Save previous project?", Assert.Single(Ui.Messages))
+                   Assert.Equal(3, RALBEVOCore.Nblocks)
+                   Ui.Answers.Enqueue("No")
+                   f.mnuNew.PerformClick()
+                   Assert.Equal(0, RALBEVOCore.Nblocks)
+                   Assert.Equal("", RALBEVOCore.FileInVIP)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub SaveAsWritesTheProjectUnderTheChosenNameAndSaveWritesItAgain()
+        Ui.Run(Sub()
+                   Dim f = ThreeModules()
+                   Dim file = SaveAs(f, "saved.VIP")
+                   Assert.Equal(file, RALBEVOCore.FileInVIP)
+                   Using r As New BinaryReader(IO.File.OpenRead(file))
+                       Assert.Equal(120517, r.ReadInt32())
+                   End Using
+                   Dim size = New FileInfo(file).Length
+                   f.ButtonCreate.PerformClick()
+                   f.mnuSave.PerformClick()
+                   Assert.True(New FileInfo(file).Length > size)
+                   Assert.Empty(Ui.Messages)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub OpenBringsBackTheSavedProject()
+        Ui.Run(Sub()
+                   Dim f = ThreeModules()
+                   f.TextTitle.Text = "three modules"
+                   RALBEVOCore.BlocksDat(2, 3) = 7
+                   RALBEVOCore.MatrixFlow(1, 3) = 4 : RALBEVOCore.MatrixUnit(1, 3) = 2.5
+                   RALBEVOCore.RalbeVoEnclosure = 1.5
+                   Dim file = SaveAs(f, "reopened.VIP")
+                   Ui.NewProject()
+                   Ui.Answers.Enqueue(file)
+                   f.mnuOpen.PerformClick()
+                   Assert.Equal(3, RALBEVOCore.Nblocks)
+                   Assert.Equal("three modules", f.TextTitle.Text)
+                   Assert.Equal(7.0F, RALBEVOCore.BlocksDat(2, 3))
+                   Assert.Equal(4.0F, RALBEVOCore.MatrixFlow(1, 3))
+                   Assert.Equal(2.5F, RALBEVOCore.MatrixUnit(1, 3))
+                   Assert.Equal(1.5F, RALBEVOCore.RalbeVoEnclosure)
+                   Assert.Empty(Ui.Messages)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub OpenReadsTheOlderFormatAndRefusesAFileThatIsNoProject()
+        Ui.Run(Sub()
+                   Dim f = ThreeModules()
+                   f.TextTitle.Text = "older format"
+                   Dim older = Path.Combine(Folder, "older.VIP")
+                   RALBEVOCore.SavePL0(older)
+                   Ui.NewProject()
+                   Ui.Answers.Enqueue(older)
+                   f.mnuOpen.PerformClick()
+                   Assert.Equal(3, RALBEVOCore.Nblocks)
+                   Assert.Equal("older format", f.TextTitle.Text)
+                   Assert.Empty(Ui.Messages)
+
+                   Dim notProject = Path.Combine(Folder, "notes.VIP")
+                   File.WriteAllText(notProject, "a shopping list" & vbCrLf)
+                   Ui.NewProject()
+                   Ui.Answers.Enqueue(notProject)
+                   f.mnuOpen.PerformClick()
+                   Assert.Contains("is not a valid project file", Assert.Single(Ui.Messages))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ImportModuleDataMakesAModuleOfEachLine()
+        Ui.Run(Sub()
+                   Dim f = Ui.NewProject()
+                   Dim data = Path.Combine(Path.GetTempPath(), "vip-modules.txt")
+                   File.WriteAllText(data, "1,6,4" & vbCrLf & "2,30,0.5,2" & vbCrLf)
+                   Ui.Answers.Enqueue(New Action(Of Form)(Sub(d)
+                                                             Dim import = CType(d, VIPImportModules)
+                                                             import.radioWithSerialNumber.Checked = True
+                                                             Ui.Answers.Enqueue(data)
+                                                             import.buttonImport.PerformClick()
+                                                         End Sub))
+                   f.MenuItem5.PerformClick()
+                   Assert.Equal("All modules have been imported.", Ui.Messages.Last())
+                   Assert.Equal(2, RALBEVOCore.Nblocks)
+                   Assert.Equal({6.0F, 4.0F}, {RALBEVOCore.BlocksDat(1, 3), RALBEVOCore.BlocksDat(1, 4)})
+                   Assert.Equal({30.0F, 0.5F, 2.0F}, {RALBEVOCore.BlocksDat(2, 9), RALBEVOCore.BlocksDat(2, 10), RALBEVOCore.BlocksDat(2, 11)})
+                   Assert.Equal(2, f.DataGridView1.Rows.Count)
+               End Sub)
+    End Sub
+
+    Private Shared Sub Hover(ByVal c As Control)
+        GetType(Control).GetMethod("OnMouseEnter", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(c, {EventArgs.Empty})
+    End Sub
+
+    <Fact>
+    Public Sub ExportWritesModulesMatricesAndTheCadScript()
+        Ui.Run(Sub()
+                   Dim f = Ui.NewProject()
+                   f.mnuL3.PerformClick()
+                   f.FinishButton.PerformClick()
+                   Dim files = {"L003_Dims.CSV", "L003-FlowMatrix.CSV", "L003-UnitCostMatrix.CSV", "L003-CostMatrix.CSV", "L003.SCR"}
+                   For Each name In files
+                       File.Delete(name)
+                   Next
+                   Ui.Answers.Enqueue(New Action(Of Form)(Sub(d)
+                                                             Dim export = CType(d, VIPExport)
+                                                             export.ButtonExportModule.PerformClick()
+                                                             ' the matrix and script buttons show while the pointer is on their heading
+                                                             Hover(export.ButtonExportMatrix)
+                                                             export.ButtonFlowMatrix.PerformClick()
+                                                             export.ButtonUnitCostMatrix.PerformClick()
+                                                             export.ButtonCostMatrix.PerformClick()
+                                                             Hover(export.ButtonExportACad)
+                                                             export.ButtonGenerate.PerformClick()
+                                                             export.Close()
+                                                         End Sub))
+                   f.mnuExport.PerformClick()
+                   Assert.Equal(5, Ui.Messages.Count)
+                   Assert.Equal({"1,8,8", "2,4,12", "3,12,4"}, File.ReadAllLines("L003_Dims.CSV"))
+                   Assert.Equal(3, File.ReadAllLines("L003-CostMatrix.CSV").Length)
+                   Assert.Contains("LINE", File.ReadAllLines("L003.SCR"))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ExitAsksToSaveAChangedProjectAndCancelKeepsTheWindow()
+        Ui.Run(Sub()
+                   Dim f = ThreeModules()
+                   Ui.Answers.Enqueue("Cancel")
+                   f.mnuExit.PerformClick()
+                   Ui.Answers.Enqueue("Cancel")
+                   f.Close()
+                   Assert.Equal({"Save previous project?", "Save previous project?"}, Ui.Messages)
+                   Assert.True(f.Visible)
+                   Assert.Equal(3, RALBEVOCore.Nblocks)
+               End Sub)
+    End Sub
+End Class
