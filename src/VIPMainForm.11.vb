@@ -415,8 +415,8 @@ Partial Public Class VIPMainForm
         If idCurrentModuleMainForm > Nblocks Then idCurrentModuleMainForm -= 1
 
         'Current display is cleared here. It will be refreshed a little later.
-        DataGridView1.Rows.RemoveAt(Nblocks)
-        DataGridView2.Rows.RemoveAt(Nblocks)
+        TableModules.DefaultView.Delete(Nblocks)
+        TableMatrix.DefaultView.Delete(Nblocks)
 
         If Nblocks = 0 Then
             'If user deletes EVERY module, then reset some stuff

@@ -508,12 +508,13 @@ Partial Public Class VIPMainForm
 
     Public Sub ClearDataGrid()
         Dim I As Short
-        ' Rows are removed from last to first so the remaining indices stay valid.
+        ' Rows are removed from last to first so the remaining indices stay valid. They are
+        ' deleted from the views the grids are bound to, which the grids then follow.
         For I = DataGridView1.RowCount - 1 To 0 Step -1
-            DataGridView1.Rows.RemoveAt(I)
+            TableModules.DefaultView.Delete(I)
         Next I
         For I = DataGridView2.RowCount - 1 To 0 Step -1
-            DataGridView2.Rows.RemoveAt(I)
+            TableMatrix.DefaultView.Delete(I)
         Next I
     End Sub
 

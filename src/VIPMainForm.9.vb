@@ -572,7 +572,7 @@ Partial Public Class VIPMainForm
                     Case 5
                         mytextbox.Text = BlocksDat(e.RowIndex + 1, 3)
                     Case 6
-                        mytextbox.Text = BlocksDat(e.RowIndex + 1, 3)
+                        mytextbox.Text = BlocksDat(e.RowIndex + 1, 4)
                     Case 7
                         mytextbox.Text = BlocksDat(e.RowIndex + 1, 1)
                     Case 8

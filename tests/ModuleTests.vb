@@ -1,0 +1,124 @@
+Imports System.Reflection
+Imports VIPMILAVEL
+
+Public Class ModuleTests
+    ''' <summary>A click on a cell of the module table, as the grid reports it.</summary>
+    Private Shared Sub ClickCell(ByVal f As VIPMainForm, ByVal column As Integer, ByVal row As Integer)
+        f.DataGridView1.CurrentCell = f.DataGridView1.Item(column, row)
+        GetType(DataGridView).GetMethod("OnCellMouseClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f.DataGridView1,
+            {New DataGridViewCellMouseEventArgs(column, row, 1, 1, New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0))})
+    End Sub
+
+    ''' <summary>Types text into a cell of the module table and leaves it.</summary>
+    Private Shared Sub Type(ByVal f As VIPMainForm, ByVal column As Integer, ByVal row As Integer, ByVal text As String)
+        ClickCell(f, column, row)
+        f.DataGridView1.BeginEdit(True)
+        f.DataGridView1.EditingControl.Text = text
+        f.DataGridView1.EndEdit()
+    End Sub
+
+    Private Shared Sub SetPreferences(ByVal f As VIPMainForm, ByVal length As String, ByVal width As String)
+        Ui.Answers.Enqueue(New Action(Of Form)(Sub(p)
+                                                  Dim prefs = CType(p, VIPModulePreferences)
+                                                  prefs.radioCreateHardAsSpec.Checked = True
+                                                  prefs.textHardModuleLength.Text = length
+                                                  prefs.textHardModuleWidth.Text = width
+                                                  prefs.ButtonOK.PerformClick()
+                                              End Sub))
+        f.ButtonResetDefaultSize.PerformClick()
+    End Sub
+
+    <Fact>
+    Public Sub ModulesAreCreatedBrowsedAndDeletedWithRenumbering()
+        Ui.Run(Sub()
+                   Dim f = Ui.NewProject()
+                   For Each size In {"4", "6", "8"}
+                       SetPreferences(f, size, "2")
+                       f.ButtonCreate.PerformClick()
+                   Next
+                   Assert.Equal(3, f.DataGridView1.Rows.Count)
+                   Assert.Equal({4.0F, 6.0F, 8.0F}, {RALBEVOCore.BlocksDat(1, 3), RALBEVOCore.BlocksDat(2, 3), RALBEVOCore.BlocksDat(3, 3)})
+                   f.buttonPrev.PerformClick()
+                   Assert.Equal(2, RALBEVOCore.idCurrentModuleMainForm)
+                   Assert.Contains("Module  2", f.groupModuleGraphicDisplay.Text)
+                   f.textGridsize.Text = "2"
+                   Assert.Equal(2.0F, RALBEVOCore.SnapIncrement)
+                   f.Button3.PerformClick()
+                   f.ButtonModuleZoomOut.PerformClick()
+                   f.buttonZoomAll.PerformClick()
+                   Ui.Answers.Enqueue("Yes")
+                   f.buttonDelete.PerformClick()
+                   Assert.Contains("Confirm deletion of module  2", Assert.Single(Ui.Messages))
+                   Assert.Equal(2, RALBEVOCore.Nblocks)
+                   Assert.Equal(2, f.DataGridView1.Rows.Count)
+                   Assert.Equal(8.0F, RALBEVOCore.BlocksDat(2, 3))
+                   Assert.Equal("8", CStr(f.DataGridView1.Item(5, 1).Value))
+                   f.buttonNext.PerformClick()
+                   Assert.Equal(2, RALBEVOCore.idCurrentModuleMainForm)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub PreferencesShapeTheNextModuleAndResetDefaultsOpensThem()
+        Ui.Run(Sub()
+                   Dim f = Ui.NewProject()
+                   SetPreferences(f, "7", "3")
+                   f.ButtonCreate.PerformClick()
+                   Assert.Equal({7.0F, 3.0F, 21.0F}, {RALBEVOCore.BlocksDat(1, 3), RALBEVOCore.BlocksDat(1, 4), RALBEVOCore.BlocksDat(1, 9)})
+                   ' soft modules of area 50 from the toolbar's Reset Defaults
+                   Ui.Answers.Enqueue(New Action(Of Form)(Sub(p)
+                                                             Dim prefs = CType(p, VIPModulePreferences)
+                                                             prefs.radioCreateSoftAsSpec.Checked = True
+                                                             prefs.textModuleArea.Text = "50"
+                                                             prefs.ButtonOK.PerformClick()
+                                                         End Sub))
+                   f.ToolStripButtonReset.PerformClick()
+                   f.ButtonCreate.PerformClick()
+                   Assert.Equal(1.0F, RALBEVOCore.BlocksDat(2, 16))
+                   Assert.Equal(50.0F, RALBEVOCore.BlocksDat(2, 9))
+                   Assert.Equal("Soft", CStr(f.DataGridView1.Item(1, 1).Value))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub TableEditsReachTheModuleData()
+        Ui.Run(Sub()
+                   Dim f = Ui.NewProject()
+                   SetPreferences(f, "4", "2")
+                   f.ButtonCreate.PerformClick()
+                   f.ButtonCreate.PerformClick()
+                   Type(f, 5, 1, "10")
+                   Assert.Equal(10.0F, RALBEVOCore.BlocksDat(2, 3))
+                   Assert.Equal("20", CStr(f.DataGridView1.Item(4, 1).Value).Trim())
+                   Type(f, 6, 1, "3")
+                   Assert.Equal(3.0F, RALBEVOCore.BlocksDat(2, 4))
+                   ' Hard to Soft, then back to Hard through Hard Module Dimensions; Cancel keeps Soft
+                   ClickCell(f, 1, 0)
+                   Assert.Equal(1.0F, RALBEVOCore.BlocksDat(1, 16))
+                   Ui.Answers.Enqueue(New Action(Of Form)(Sub(d) CType(d, VIPHardDimensions).ButtonCancel.PerformClick()))
+                   ClickCell(f, 1, 0)
+                   Assert.Equal(1.0F, RALBEVOCore.BlocksDat(1, 16))
+                   Ui.Answers.Enqueue(New Action(Of Form)(Sub(d)
+                                                             Dim dims = CType(d, VIPHardDimensions)
+                                                             dims.textHardModuleLength.Text = "5"
+                                                             dims.textHardModuleWidth.Text = "6"
+                                                             dims.ButtonSave.PerformClick()
+                                                         End Sub))
+                   ClickCell(f, 1, 0)
+                   Assert.Equal({0.0F, 5.0F, 6.0F}, {RALBEVOCore.BlocksDat(1, 16), RALBEVOCore.BlocksDat(1, 3), RALBEVOCore.BlocksDat(1, 4)})
+                   ' Mobility and Orientation toggle
+                   ClickCell(f, 3, 1)
+                   Assert.Equal(1.0F, RALBEVOCore.BlocksDat(2, 13))
+                   ClickCell(f, 2, 1)
+                   Assert.Equal(1.0F, RALBEVOCore.BlocksDat(2, 17))
+                   ' Output Mode locks the table
+                   f.ButtonExpandDataGrid.PerformClick()
+                   Assert.Equal("Squeeze Table", f.ButtonExpandDataGrid.Text)
+                   f.mnuL3.PerformClick()
+                   f.FinishButton.PerformClick()
+                   Ui.Messages.Clear()
+                   ClickCell(f, 5, 0)
+                   Assert.Contains("Output Mode", Assert.Single(Ui.Messages))
+               End Sub)
+    End Sub
+End Class
