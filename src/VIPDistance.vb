@@ -57,7 +57,7 @@ Public Class VIPDistance
             RALBEVOCore.RalbeVoBoundPair(RALBEVOCore.I, 2) = Me.ListView1.Items.Item(RALBEVOCore.I - 1).SubItems(2).Text
             RALBEVOCore.RalbeVoBoundValue(RALBEVOCore.I) = Me.ListView1.Items.Item(RALBEVOCore.I - 1).SubItems(3).Text
         Next RALBEVOCore.I
-        Dispose()
+        Close()
     End Sub
     Private Sub comboModuleI_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles comboModuleI.SelectedIndexChanged
 
@@ -163,6 +163,6 @@ Public Class VIPDistance
     End Sub
 
     Private Sub ButtonCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonCancel.Click
-        Dispose()
+        Close()
     End Sub
 End Class

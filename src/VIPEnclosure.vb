@@ -53,7 +53,7 @@ Public Class VIPEnclosure
 
         Me.Canceled = False
 
-        Me.Dispose()
+        Me.Close()
 
     End Sub
 
@@ -90,7 +90,7 @@ Public Class VIPEnclosure
     Private Sub ButtonCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonCancel.Click
 
         Me.Canceled = True
-        Me.Dispose()
+        Me.Close()
 
     End Sub
 

@@ -149,6 +149,7 @@ Public Class VIPMatrix
                 End If
             Next J
         Next I
+        Close()
         Dispose()
     End Sub
 

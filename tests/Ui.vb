@@ -50,6 +50,11 @@ Public Module Ui
                                                err = ex
                                            End Try
                                            If err Is Nothing Then err = Failure
+                                           ' a dialog must leave the main window usable
+                                           For Each main In Application.OpenForms.OfType(Of VIPMILAVEL.VIPMainForm)().Where(Function(m) Not m.Enabled).ToArray()
+                                               If err Is Nothing Then err = New InvalidOperationException("The main window was left disabled.")
+                                               main.Enabled = True
+                                           Next
                                        End Sub))
         If err IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(err).Throw()
     End Sub
