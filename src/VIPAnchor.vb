@@ -105,7 +105,7 @@ Public Class VIPAnchor
         DataGridViewAnchor.Columns(3).Width = 62
         DataGridViewAnchor.Columns(4).Width = 62
         DataGridViewAnchor.Columns(5).Width = 35
-        DataGridViewAnchor.Columns(6).Width = 1
+        DataGridViewAnchor.Columns(6).Width = 5
 
     End Sub
     ''' <summary>
@@ -604,7 +604,7 @@ Public Class VIPAnchor
                 ComingFromOtherForm = False
             End If
         Next I
-        Me.Dispose()
+        Me.Close()
 
     End Sub
 
@@ -661,7 +661,7 @@ Public Class VIPAnchor
 
         Canceled = True
 
-        Me.Dispose()
+        Me.Close()
     End Sub
 
     Private Sub ButtonZoomInAnchor_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonZoomInAnchor.Click

@@ -109,6 +109,7 @@ Public Class VIPModulesPD
                 RALBEVOCore.BlocksDat(I, RALBEVOCore.J) = RALBEVOCore.BlocksDatTmp(I, RALBEVOCore.J)
             Next
         Next
+        Me.Close()
         Me.Dispose()
     End Sub
 
@@ -118,6 +119,7 @@ Public Class VIPModulesPD
         ' ModuleSave may already have cleared ProjectSaved while switching modules, so both flags
         ' are put back to their values from load.
         RALBEVOCore.ProjectSaved = ProjectSavedTmp : RALBEVOCore.PDHasBeenModified = PDHasBeenModifiedTmp
+        Me.Close()
         Me.Dispose()
     End Sub
 

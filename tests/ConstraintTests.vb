@@ -9,20 +9,13 @@ Public Class ConstraintTests
         Return f
     End Function
 
-    Private Shared Sub Type(ByVal grid As DataGridView, ByVal column As Integer, ByVal row As Integer, ByVal text As String)
-        grid.CurrentCell = grid.Item(column, row)
-        grid.BeginEdit(True)
-        grid.EditingControl.Text = text
-        grid.EndEdit()
-    End Sub
-
     <Fact>
     Public Sub FlowsAndUnitCostsGiveTheCostMatrixSymmetricOrNot()
         Ui.Run(Sub()
                    Dim f = ThreeModules()
                    ' the side table lists the flows from the current module, 3
-                   Type(f.DataGridView2, 2, 0, "5")
-                   Type(f.DataGridView2, 3, 0, "2")
+                   Ui.Type(f.DataGridView2, 2, 0, "5")
+                   Ui.Type(f.DataGridView2, 3, 0, "2")
                    Assert.Equal({5.0F, 2.0F, 10.0F}, {RALBEVOCore.MatrixFlow(3, 1), RALBEVOCore.MatrixUnit(3, 1), RALBEVOCore.MatrixCost(3, 1)})
                    Assert.Equal(10.0F, RALBEVOCore.MatrixCost(1, 3))
                    ' the full flow matrix, symmetric, then asymmetric
@@ -31,7 +24,7 @@ Public Class ConstraintTests
                                                                  Dim m = CType(d, VIPMatrix)
                                                                  m.CheckBox1.Checked = symmetric
                                                                  m.Option3.PerformClick()
-                                                                 Type(m.DataGridView2, If(symmetric, 1, 2), 0, "7")
+                                                                 Ui.Type(m.DataGridView2, If(symmetric, 1, 2), 0, "7")
                                                                  m.AlfaOK.PerformClick()
                                                              End Sub))
                        f.buttonMore.PerformClick()

@@ -1,22 +1,6 @@
-Imports System.Reflection
 Imports VIPMILAVEL
 
 Public Class ModuleTests
-    ''' <summary>A click on a cell of the module table, as the grid reports it.</summary>
-    Private Shared Sub ClickCell(ByVal f As VIPMainForm, ByVal column As Integer, ByVal row As Integer)
-        f.DataGridView1.CurrentCell = f.DataGridView1.Item(column, row)
-        GetType(DataGridView).GetMethod("OnCellMouseClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f.DataGridView1,
-            {New DataGridViewCellMouseEventArgs(column, row, 1, 1, New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0))})
-    End Sub
-
-    ''' <summary>Types text into a cell of the module table and leaves it.</summary>
-    Private Shared Sub Type(ByVal f As VIPMainForm, ByVal column As Integer, ByVal row As Integer, ByVal text As String)
-        ClickCell(f, column, row)
-        f.DataGridView1.BeginEdit(True)
-        f.DataGridView1.EditingControl.Text = text
-        f.DataGridView1.EndEdit()
-    End Sub
-
     Private Shared Sub SetPreferences(ByVal f As VIPMainForm, ByVal length As String, ByVal width As String)
         Ui.Answers.Enqueue(New Action(Of Form)(Sub(p)
                                                   Dim prefs = CType(p, VIPModulePreferences)
@@ -87,16 +71,16 @@ Public Class ModuleTests
                    SetPreferences(f, "4", "2")
                    f.ButtonCreate.PerformClick()
                    f.ButtonCreate.PerformClick()
-                   Type(f, 5, 1, "10")
+                   Ui.Type(f.DataGridView1, 5, 1, "10")
                    Assert.Equal(10.0F, RALBEVOCore.BlocksDat(2, 3))
                    Assert.Equal("20", CStr(f.DataGridView1.Item(4, 1).Value).Trim())
-                   Type(f, 6, 1, "3")
+                   Ui.Type(f.DataGridView1, 6, 1, "3")
                    Assert.Equal(3.0F, RALBEVOCore.BlocksDat(2, 4))
                    ' Hard to Soft, then back to Hard through Hard Module Dimensions; Cancel keeps Soft
-                   ClickCell(f, 1, 0)
+                   Ui.ClickCell(f.DataGridView1, 1, 0)
                    Assert.Equal(1.0F, RALBEVOCore.BlocksDat(1, 16))
                    Ui.Answers.Enqueue(New Action(Of Form)(Sub(d) CType(d, VIPHardDimensions).ButtonCancel.PerformClick()))
-                   ClickCell(f, 1, 0)
+                   Ui.ClickCell(f.DataGridView1, 1, 0)
                    Assert.Equal(1.0F, RALBEVOCore.BlocksDat(1, 16))
                    Ui.Answers.Enqueue(New Action(Of Form)(Sub(d)
                                                              Dim dims = CType(d, VIPHardDimensions)
@@ -104,12 +88,12 @@ Public Class ModuleTests
                                                              dims.textHardModuleWidth.Text = "6"
                                                              dims.ButtonSave.PerformClick()
                                                          End Sub))
-                   ClickCell(f, 1, 0)
+                   Ui.ClickCell(f.DataGridView1, 1, 0)
                    Assert.Equal({0.0F, 5.0F, 6.0F}, {RALBEVOCore.BlocksDat(1, 16), RALBEVOCore.BlocksDat(1, 3), RALBEVOCore.BlocksDat(1, 4)})
                    ' Mobility and Orientation toggle
-                   ClickCell(f, 3, 1)
+                   Ui.ClickCell(f.DataGridView1, 3, 1)
                    Assert.Equal(1.0F, RALBEVOCore.BlocksDat(2, 13))
-                   ClickCell(f, 2, 1)
+                   Ui.ClickCell(f.DataGridView1, 2, 1)
                    Assert.Equal(1.0F, RALBEVOCore.BlocksDat(2, 17))
                    ' Output Mode locks the table
                    f.ButtonExpandDataGrid.PerformClick()
@@ -117,7 +101,7 @@ Public Class ModuleTests
                    f.mnuL3.PerformClick()
                    f.FinishButton.PerformClick()
                    Ui.Messages.Clear()
-                   ClickCell(f, 5, 0)
+                   Ui.ClickCell(f.DataGridView1, 5, 0)
                    Assert.Contains("Output Mode", Assert.Single(Ui.Messages))
                End Sub)
     End Sub

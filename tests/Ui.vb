@@ -111,6 +111,21 @@ Public Module Ui
         End If
     End Sub
 
+    ''' <summary>A click on a cell of a grid, as the grid reports it.</summary>
+    Public Sub ClickCell(ByVal grid As DataGridView, ByVal column As Integer, ByVal row As Integer)
+        grid.CurrentCell = grid.Item(column, row)
+        GetType(DataGridView).GetMethod("OnCellMouseClick", Hidden).Invoke(grid,
+            {New DataGridViewCellMouseEventArgs(column, row, 1, 1, New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0))})
+    End Sub
+
+    ''' <summary>Types text into a cell of a grid and leaves it.</summary>
+    Public Sub Type(ByVal grid As DataGridView, ByVal column As Integer, ByVal row As Integer, ByVal text As String)
+        ClickCell(grid, column, row)
+        grid.BeginEdit(True)
+        grid.EditingControl.Text = text
+        grid.EndEdit()
+    End Sub
+
     ''' <summary>The main window with a new empty project, as File > New leaves it.</summary>
     Public Function NewProject() As VIPMILAVEL.VIPMainForm
         Dim f As VIPMILAVEL.VIPMainForm = MainForm()
