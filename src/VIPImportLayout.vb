@@ -65,6 +65,7 @@ Public Class VIPImportLayout
                     FileClose(1)
                     MsgBox(" Layout data for " & Str(Nblocks) & " modules imported.")
                     ' Disposing the form closes it, so one import is done per opening of the form.
+                    Me.Close()
                     Me.Dispose()
                     Exit Sub
 
@@ -83,6 +84,7 @@ Public Class VIPImportLayout
                     Next I
                     FileClose(1)
                     MsgBox(" Layout data for " & Str(Nblocks) & " modules imported.")
+                    Me.Close()
                     Me.Dispose()
                     Exit Sub
 
@@ -135,6 +137,7 @@ Public Class VIPImportLayout
 
                     FileClose(1)
                     MsgBox(" Layout data for " & Str(Nblocks) & " modules imported.")
+                    Me.Close()
                     Me.Dispose()
                     Exit Sub
 
@@ -176,6 +179,7 @@ Public Class VIPImportLayout
 
                     FileClose(1)
                     MsgBox(" Layout data for " & Str(Nblocks) & " modules imported.")
+                    Me.Close()
                     Me.Dispose()
                     Exit Sub
 
@@ -216,6 +220,7 @@ Public Class VIPImportLayout
                     Next I
                     FileClose(1)
                     MsgBox(" Layout data for " & Str(Nblocks) & " modules imported.")
+                    Me.Close()
                     Me.Dispose()
                     Exit Sub
                 End While
@@ -254,6 +259,7 @@ Public Class VIPImportLayout
                     Next I
                     FileClose(1)
                     MsgBox(" Layout data for " & Str(Nblocks) & " modules imported.")
+                    Me.Close()
                     Me.Dispose()
                     Exit Sub
 
@@ -268,11 +274,13 @@ Public Class VIPImportLayout
 L90:    MsgBox("Error in input data. Make sure you have Module ID as the first data item on each line and you have the number of data lines ame as the number of modules in your problem.")
         FileClose(1)
 
+        Me.Close()
         Me.Dispose()
 
     End Sub
 
     Private Sub buttonCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles buttonCancel.Click
+        Me.Close()
         Me.Dispose()
     End Sub
 End Class

@@ -49,7 +49,8 @@ Public Module Ui
                                            Catch ex As Exception
                                                err = ex
                                            End Try
-                                           If err Is Nothing Then err = Failure
+                                           ' a failure inside a dialog comes first: the rest follows from it
+                                           If Failure IsNot Nothing Then err = Failure
                                            ' a dialog must leave the main window usable
                                            For Each main In Application.OpenForms.OfType(Of VIPMILAVEL.VIPMainForm)().Where(Function(m) Not m.Enabled).ToArray()
                                                If err Is Nothing Then err = New InvalidOperationException("The main window was left disabled.")
