@@ -1,18 +1,10 @@
 Imports VIPMILAVEL
 
 Public Class ConstraintTests
-    Private Shared Function ThreeModules() As VIPMainForm
-        Dim f = Ui.NewProject()
-        For i = 1 To 3
-            f.ButtonCreate.PerformClick()
-        Next
-        Return f
-    End Function
-
     <Fact>
     Public Sub FlowsAndUnitCostsGiveTheCostMatrixSymmetricOrNot()
         Ui.Run(Sub()
-                   Dim f = ThreeModules()
+                   Dim f = Ui.ThreeModules()
                    ' the side table lists the flows from the current module, 3
                    Ui.Type(f.DataGridView2, 2, 0, "5")
                    Ui.Type(f.DataGridView2, 3, 0, "2")
@@ -39,7 +31,7 @@ Public Class ConstraintTests
     <Fact>
     Public Sub EnclosureStoresItsRatioAndCancelKeepsIt()
         Ui.Run(Sub()
-                   Dim f = ThreeModules()
+                   Dim f = Ui.ThreeModules()
                    Ui.Answers.Enqueue(New Action(Of Form)(Sub(d)
                                                              Dim en = CType(d, VIPEnclosure)
                                                              en.radioEnclosureAR.Checked = True
@@ -62,7 +54,7 @@ Public Class ConstraintTests
     <Fact>
     Public Sub DistanceBoundsAreAddedCheckedAndDeleted()
         Ui.Run(Sub()
-                   Dim f = ThreeModules()
+                   Dim f = Ui.ThreeModules()
                    Ui.Answers.Enqueue(New Action(Of Form)(Sub(d)
                                                              Dim dist = CType(d, VIPDistance)
                                                              dist.textUB.Text = "20"

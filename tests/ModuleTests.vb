@@ -1,23 +1,12 @@
 Imports VIPMILAVEL
 
 Public Class ModuleTests
-    Private Shared Sub SetPreferences(ByVal f As VIPMainForm, ByVal length As String, ByVal width As String)
-        Ui.Answers.Enqueue(New Action(Of Form)(Sub(p)
-                                                  Dim prefs = CType(p, VIPModulePreferences)
-                                                  prefs.radioCreateHardAsSpec.Checked = True
-                                                  prefs.textHardModuleLength.Text = length
-                                                  prefs.textHardModuleWidth.Text = width
-                                                  prefs.ButtonOK.PerformClick()
-                                              End Sub))
-        f.ButtonResetDefaultSize.PerformClick()
-    End Sub
-
     <Fact>
     Public Sub ModulesAreCreatedBrowsedAndDeletedWithRenumbering()
         Ui.Run(Sub()
                    Dim f = Ui.NewProject()
                    For Each size In {"4", "6", "8"}
-                       SetPreferences(f, size, "2")
+                       Ui.HardModules(f, size, "2")
                        f.ButtonCreate.PerformClick()
                    Next
                    Assert.Equal(3, f.DataGridView1.Rows.Count)
@@ -46,7 +35,7 @@ Public Class ModuleTests
     Public Sub PreferencesShapeTheNextModuleAndResetDefaultsOpensThem()
         Ui.Run(Sub()
                    Dim f = Ui.NewProject()
-                   SetPreferences(f, "7", "3")
+                   Ui.HardModules(f, "7", "3")
                    f.ButtonCreate.PerformClick()
                    Assert.Equal({7.0F, 3.0F, 21.0F}, {RALBEVOCore.BlocksDat(1, 3), RALBEVOCore.BlocksDat(1, 4), RALBEVOCore.BlocksDat(1, 9)})
                    ' soft modules of area 50 from the toolbar's Reset Defaults
@@ -68,7 +57,7 @@ Public Class ModuleTests
     Public Sub TableEditsReachTheModuleData()
         Ui.Run(Sub()
                    Dim f = Ui.NewProject()
-                   SetPreferences(f, "4", "2")
+                   Ui.HardModules(f, "4", "2")
                    f.ButtonCreate.PerformClick()
                    f.ButtonCreate.PerformClick()
                    Ui.Type(f.DataGridView1, 5, 1, "10")

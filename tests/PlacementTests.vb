@@ -1,18 +1,10 @@
 Imports VIPMILAVEL
 
 Public Class PlacementTests
-    Private Shared Function ThreeModules() As VIPMainForm
-        Dim f = Ui.NewProject()
-        For i = 1 To 3
-            f.ButtonCreate.PerformClick()
-        Next
-        Return f
-    End Function
-
     <Fact>
     Public Sub AnAnchoredModuleKeepsTheCornerTypedForItAndCancelKeepsTheOldOne()
         Ui.Run(Sub()
-                   Dim f = ThreeModules()
+                   Dim f = Ui.ThreeModules()
                    Ui.ClickCell(f.DataGridView1, 2, 1)
                    Assert.Equal(1.0F, RALBEVOCore.BlocksDat(2, 17))
                    For Each corner In {"10", "30"}
@@ -36,7 +28,7 @@ Public Class PlacementTests
     <Fact>
     Public Sub PickAndDropPointsAreStoredPerModule()
         Ui.Run(Sub()
-                   Dim f = ThreeModules()
+                   Dim f = Ui.ThreeModules()
                    Dim length = RALBEVOCore.BlocksDat(3, 3), width = RALBEVOCore.BlocksDat(3, 4)
                    Ui.Answers.Enqueue(New Action(Of Form)(Sub(d)
                                                              Dim pd = CType(d, VIPModulesPD)
@@ -59,7 +51,7 @@ Public Class PlacementTests
     <Fact>
     Public Sub PaddingIsStoredPerModule()
         Ui.Run(Sub()
-                   Dim f = ThreeModules()
+                   Dim f = Ui.ThreeModules()
                    Ui.Answers.Enqueue(New Action(Of Form)(Sub(d)
                                                              Dim pad = CType(d, VIPModulePadding)
                                                              pad.comboModule.SelectedIndex = 1
@@ -78,7 +70,7 @@ Public Class PlacementTests
     <Fact>
     Public Sub ATypedRectangleIsClosedIntoABoundaryBlock()
         Ui.Run(Sub()
-                   Dim f = ThreeModules()
+                   Dim f = Ui.ThreeModules()
                    Ui.Answers.Enqueue(New Action(Of Form)(Sub(d)
                                                              Dim b = CType(d, VIPBoundary)
                                                              b.ComboBox1.SelectedIndex = 0

@@ -1,17 +1,7 @@
 Imports VIPMILAVEL
 
 Public Class ProjectFilesTests
-    Private Shared ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "vip-projects")
-
-    ''' <summary>A new unsaved project of three modules from the default preferences.</summary>
-    Private Shared Function ThreeModules() As VIPMainForm
-        Dim f = Ui.NewProject()
-        Directory.CreateDirectory(Folder)
-        For i = 1 To 3
-            f.ButtonCreate.PerformClick()
-        Next
-        Return f
-    End Function
+    Private Shared ReadOnly Folder As String = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "vip-projects")).FullName
 
     Private Shared Function SaveAs(ByVal f As VIPMainForm, ByVal name As String) As String
         Dim file = Path.Combine(Folder, name)
@@ -24,7 +14,7 @@ Public Class ProjectFilesTests
     <Fact>
     Public Sub NewAsksToSaveAChangedProjectAndCancelKeepsIt()
         Ui.Run(Sub()
-                   Dim f = ThreeModules()
+                   Dim f = Ui.ThreeModules()
                    Ui.Answers.Enqueue("Cancel")
                    f.mnuNew.PerformClick()
                    Assert.Equal("Save previous project?", Assert.Single(Ui.Messages))
@@ -39,7 +29,7 @@ Public Class ProjectFilesTests
     <Fact>
     Public Sub SaveAsWritesTheProjectUnderTheChosenNameAndSaveWritesItAgain()
         Ui.Run(Sub()
-                   Dim f = ThreeModules()
+                   Dim f = Ui.ThreeModules()
                    Dim file = SaveAs(f, "saved.VIP")
                    Assert.Equal(file, RALBEVOCore.FileInVIP)
                    Using r As New BinaryReader(IO.File.OpenRead(file))
@@ -56,7 +46,7 @@ Public Class ProjectFilesTests
     <Fact>
     Public Sub OpenBringsBackTheSavedProject()
         Ui.Run(Sub()
-                   Dim f = ThreeModules()
+                   Dim f = Ui.ThreeModules()
                    f.TextTitle.Text = "three modules"
                    RALBEVOCore.BlocksDat(2, 3) = 7
                    RALBEVOCore.MatrixFlow(1, 3) = 4 : RALBEVOCore.MatrixUnit(1, 3) = 2.5
@@ -78,7 +68,7 @@ Public Class ProjectFilesTests
     <Fact>
     Public Sub OpenReadsTheOlderFormatAndRefusesAFileThatIsNoProject()
         Ui.Run(Sub()
-                   Dim f = ThreeModules()
+                   Dim f = Ui.ThreeModules()
                    f.TextTitle.Text = "older format"
                    Dim older = Path.Combine(Folder, "older.VIP")
                    RALBEVOCore.SavePL0(older)
@@ -156,7 +146,7 @@ Public Class ProjectFilesTests
     <Fact>
     Public Sub ExitAsksToSaveAChangedProjectAndCancelKeepsTheWindow()
         Ui.Run(Sub()
-                   Dim f = ThreeModules()
+                   Dim f = Ui.ThreeModules()
                    Ui.Answers.Enqueue("Cancel")
                    f.mnuExit.PerformClick()
                    Ui.Answers.Enqueue("Cancel")

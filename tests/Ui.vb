@@ -137,6 +137,28 @@ Public Module Ui
         Return f
     End Function
 
+    ''' <summary>Module Preferences set to create hard movable modules of the given size.</summary>
+    Public Sub HardModules(ByVal f As VIPMILAVEL.VIPMainForm, ByVal length As String, ByVal width As String)
+        Answers.Enqueue(New Action(Of Form)(Sub(p)
+                                               Dim prefs = CType(p, VIPMILAVEL.VIPModulePreferences)
+                                               prefs.radioCreateHardAsSpec.Checked = True
+                                               prefs.textHardModuleLength.Text = length
+                                               prefs.textHardModuleWidth.Text = width
+                                               prefs.ButtonOK.PerformClick()
+                                           End Sub))
+        f.ButtonResetDefaultSize.PerformClick()
+    End Sub
+
+    ''' <summary>A new unsaved project of three hard 5 by 4 modules made by Create Module.</summary>
+    Public Function ThreeModules() As VIPMILAVEL.VIPMainForm
+        Dim f As VIPMILAVEL.VIPMainForm = NewProject()
+        HardModules(f, "5", "4")
+        For i = 1 To 3
+            f.ButtonCreate.PerformClick()
+        Next
+        Return f
+    End Function
+
     ''' <summary>The main window as My.MyApplication creates it, shown once.</summary>
     Public Function MainForm() As VIPMILAVEL.VIPMainForm
         Dim f As VIPMILAVEL.VIPMainForm = VIPMILAVEL.My.MyProject.Forms.VIPMainForm
