@@ -140,6 +140,7 @@ Cancel:
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+        Me.Close()
         Me.Dispose()
     End Sub
 End Class

@@ -146,6 +146,7 @@ HandlError:
     End Sub
 
     Private Sub buttonCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles buttonCancel.Click
+        Me.Close()
         Me.Dispose()
     End Sub
 End Class

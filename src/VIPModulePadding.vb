@@ -565,6 +565,7 @@ Public Class VIPModulePadding
 
     End Sub
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonCancel.Click
+        Me.Close()
         Me.Dispose()
     End Sub
 
