@@ -538,8 +538,8 @@ Partial Public Class VIPMainForm
 
 
     ''' <summary>
-    ''' Does not cancel the edit. When the typed text is not numeric, it puts the module's stored
-    ''' BlocksDat value back into the editor, so the old value is what gets committed.
+    ''' When the typed text is not numeric, it puts the module's stored BlocksDat value back into
+    ''' the editor and keeps the cell in edit, so the old value is what gets committed next.
     ''' </summary>
     Private Sub DataGridView1_CellValidating(sender As Object, e As System.Windows.Forms.DataGridViewCellValidatingEventArgs) Handles DataGridView1.CellValidating
         Dim NewValueInt As System.Int32
@@ -585,6 +585,8 @@ Partial Public Class VIPMainForm
                         mytextbox.Text = BlocksDat(e.RowIndex + 1, 12)
 
                 End Select
+                ' Mono commits the text as it was typed unless the edit is held here.
+                e.Cancel = True
             End If
         End If
 

@@ -63,8 +63,11 @@ Public Class ModuleTests
                    Ui.Type(f.DataGridView1, 5, 1, "10")
                    Assert.Equal(10.0F, RALBEVOCore.BlocksDat(2, 3))
                    Assert.Equal("20", CStr(f.DataGridView1.Item(4, 1).Value).Trim())
-                   Ui.Type(f.DataGridView1, 6, 1, "3")
-                   Assert.Equal(3.0F, RALBEVOCore.BlocksDat(2, 4))
+                   ' a width that is no number is refused: the stored width comes back
+                   Ui.Type(f.DataGridView1, 6, 1, "wide")
+                   Assert.Equal("2", f.DataGridView1.EditingControl.Text)
+                   f.DataGridView1.EndEdit()
+                   Assert.Equal(2.0F, RALBEVOCore.BlocksDat(2, 4))
                    ' Hard to Soft, then back to Hard through Hard Module Dimensions; Cancel keeps Soft
                    Ui.ClickCell(f.DataGridView1, 1, 0)
                    Assert.Equal(1.0F, RALBEVOCore.BlocksDat(1, 16))
