@@ -34,6 +34,19 @@ Public Class AspectRatioTests
                    Assert.All(first, Sub(v) Assert.InRange(v, 0.5F, 3.0F))
                    Assert.Equal(20, RALBEVOCore.NDiscI(1))
                    Assert.Equal(first, Enumerable.Range(1, 20).Select(Function(k) RALBEVOCore.Discrete(1, k)).ToArray())
+                   ' the set is saved and opened with the project, and Optimize finds it
+                   Dim saved = Path.Combine(Path.GetTempPath(), "vip-ar-set.VIP")
+                   File.Delete(saved)
+                   Ui.Answers.Enqueue(saved)
+                   f.mnuSaveAs.PerformClick()
+                   Ui.NewProject()
+                   Ui.Answers.Enqueue(saved)
+                   f.mnuOpen.PerformClick()
+                   Assert.Equal(20, RALBEVOCore.NDiscI(1))
+                   Assert.Equal(first(19), RALBEVOCore.Discrete(1, 20))
+                   f.FinishButton.PerformClick()
+                   Assert.DoesNotContain(Ui.Messages, Function(m) m.Contains("not specified"))
+                   Assert.Contains(Ui.Messages, Function(m) m.Contains("Number of modules < 2"))
 
                    ' the list stays for the next opening and a new project; Generate replaces it
                    f = Ui.NewProject()
