@@ -54,22 +54,18 @@ Public Class VIPDiscreteAspectRatio
         'Stores the selected values, or all of them when none is selected, as the discrete set
         Dim SetID, N As Integer
         Dim Row As DataGridViewRow
+        Dim AllRows As Boolean
 
         DataGridView1.EndEdit()
         SetID = CInt(upDownSetID.Value)
+        AllRows = Not DataGridView1.Rows.Cast(Of DataGridViewRow)().Any(Function(r) CBool(r.Cells(0).Value))
         N = 0
         For Each Row In DataGridView1.Rows
-            If CBool(Row.Cells(0).Value) Then
+            If AllRows Or CBool(Row.Cells(0).Value) Then
                 N = N + 1
                 Discrete(SetID, N) = CSng(Row.Cells(1).Value)
             End If
         Next
-        If N = 0 Then
-            For Each Row In DataGridView1.Rows
-                N = N + 1
-                Discrete(SetID, N) = CSng(Row.Cells(1).Value)
-            Next
-        End If
 
         NDiscI(SetID) = N
         If NDiscreteSets < SetID Then NDiscreteSets = SetID
