@@ -204,7 +204,7 @@ Partial Public Class VIPMainForm
         ' For example, "proj.dat" becomes "proj.OUT".
         TextLine = FileInVIP.Substring(0, FileInVIP.Length - 4) & ".OUT"
         If File.Exists(TextLine) Then
-            System.Diagnostics.Process.Start("NOTEPAD.EXE", TextLine)
+            System.Diagnostics.Process.Start("NOTEPAD.EXE", """" & TextLine & """")
         Else
             MsgBox("Unable to Print. Optimized Layout not found.")
         End If

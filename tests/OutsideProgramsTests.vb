@@ -32,7 +32,7 @@ Public Class OutsideProgramsTests
                    f.FinishButton.PerformClick()
                    Dim report = Started("NOTEPAD.EXE", Sub() f.mnuPrntOutput.PerformClick())
                    Assert.EndsWith("L004B.OUT", report)
-                   Assert.Contains("Objective value", File.ReadAllText(Path.Combine(Environment.CurrentDirectory, "L004B.OUT")))
+                   Assert.Contains("Objective value", File.ReadAllText(report))
                    Assert.Empty(Ui.Messages)
                End Sub)
     End Sub
