@@ -10,6 +10,8 @@ Partial Public Class VIPMainForm
     ByVal e As System.Drawing.Printing.PrintPageEventArgs)
         Try
             If Nblocks = 0 Then Exit Sub
+            ' The page is laid out in hundredths of an inch; Mono's printer draws these numbers as points.
+            If Type.GetType("Mono.Runtime") IsNot Nothing Then e.Graphics.ScaleTransform(0.72F, 0.72F)
             Dim PageLimit As Integer = 22
             Dim pgLoc As Integer = 0
 

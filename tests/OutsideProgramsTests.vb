@@ -85,6 +85,10 @@ Public Class OutsideProgramsTests
                    Assert.NotNull(printed)
                    Threading.Thread.Sleep(500)
                    Assert.Contains("/Count 2", File.ReadAllText(printed))
+                   ' page 1 ends with module 22, each row with all 12 columns up to AR-Set
+                   Dim text = Diagnostics.Process.Start(New Diagnostics.ProcessStartInfo("pdftotext", "-layout -f 1 -l 1 """ & printed & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True}).StandardOutput.ReadToEnd()
+                   Assert.Matches("(?m)AR-UB\s+AR-Set\s*$", text)
+                   Assert.Matches("(?m)^22\s+Hard(\s+\S+){10}\s*$", text)
                End Sub)
     End Sub
 End Class
