@@ -246,13 +246,13 @@ Module RALBEVOCore
     End Sub
 
     ''' <summary>
-    ''' Replaces everything from the first dot with EXT. "layout.pl0" becomes "layout.PLT", and
-    ''' "a.b.pl0" becomes "a.PLT". A name without a dot just gets EXT appended.
+    ''' Replaces everything from the last dot with EXT. "layout.pl0" becomes "layout.PLT", and
+    ''' "a.b.pl0" becomes "a.b.PLT". A name without a dot just gets EXT appended.
     ''' </summary>
     Public Sub SetFileName(ByVal EXT As String, ByVal fname1 As String, ByRef fname2 As String)
 
         Dim LenString As String = CStr(Len(fname1))
-        Dim Pos As String = CStr(InStr(1, fname1, ".", CompareMethod.Text))
+        Dim Pos As String = CStr(InStrRev(fname1, ".", -1, CompareMethod.Text))
         Dim Pos1 As String = CStr(Pos - 1)
         If CDbl(Pos) > 0 Then
             fname2 = Microsoft.VisualBasic.Left(fname1, CInt(Pos1)) & EXT

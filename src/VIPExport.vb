@@ -188,7 +188,7 @@ Public Class VIPExport
                 If J = Nblocks Then
                     WriteLine(1, MatrixFlow(I, J))
                 Else
-                    Write(1, MatrixFlow(I, J), ",")
+                    Write(1, MatrixFlow(I, J))
                 End If
             Next J
         Next I
@@ -212,7 +212,7 @@ Public Class VIPExport
                 If J = Nblocks Then
                     WriteLine(1, MatrixUnit(I, J))
                 Else
-                    Write(1, MatrixUnit(I, J), ",")
+                    Write(1, MatrixUnit(I, J))
                 End If
             Next J
         Next I

@@ -118,11 +118,14 @@ Public Class ProjectFilesTests
         Ui.Run(Sub()
                    Dim f = Ui.NewProject()
                    f.mnuL3.PerformClick()
-                   f.FinishButton.PerformClick()
-                   Dim files = {"L003_Dims.CSV", "L003-FlowMatrix.CSV", "L003-UnitCostMatrix.CSV", "L003-CostMatrix.CSV", "L003.SCR"}
-                   For Each name In files
+                   ' a folder with a dot in its name keeps the files beside the project
+                   Dim dir = Directory.CreateDirectory(Path.Combine(Folder, "v1.0")).FullName
+                   For Each name In Directory.GetFiles(dir)
                        File.Delete(name)
                    Next
+                   SaveAs(f, "v1.0/L3.VIP")
+                   f.FinishButton.PerformClick()
+                   Assert.True(File.Exists(Path.Combine(dir, "L3.PLT")))
                    Ui.Answers.Enqueue(New Action(Of Form)(Sub(d)
                                                              Dim export = CType(d, VIPExport)
                                                              export.ButtonExportModule.PerformClick()
@@ -137,9 +140,12 @@ Public Class ProjectFilesTests
                                                          End Sub))
                    f.mnuExport.PerformClick()
                    Assert.Equal(5, Ui.Messages.Count)
-                   Assert.Equal({"1,8,8", "2,4,12", "3,12,4"}, File.ReadAllLines("L003_Dims.CSV"))
-                   Assert.Equal(3, File.ReadAllLines("L003-CostMatrix.CSV").Length)
-                   Assert.Contains("LINE", File.ReadAllLines("L003.SCR"))
+                   Assert.Equal({"1,8,8", "2,4,12", "3,12,4"}, File.ReadAllLines(Path.Combine(dir, "L3_Dims.CSV")))
+                   Dim rows = Function(m As Single(,)) Enumerable.Range(1, 3).Select(Function(i) String.Join(",", Enumerable.Range(1, 3).Select(Function(j) m(i, j)))).ToArray()
+                   Assert.Equal(rows(RALBEVOCore.MatrixFlow), File.ReadAllLines(Path.Combine(dir, "L3-FlowMatrix.CSV")))
+                   Assert.Equal(rows(RALBEVOCore.MatrixUnit), File.ReadAllLines(Path.Combine(dir, "L3-UnitCostMatrix.CSV")))
+                   Assert.Equal(rows(RALBEVOCore.MatrixCost), File.ReadAllLines(Path.Combine(dir, "L3-CostMatrix.CSV")))
+                   Assert.Contains("LINE", File.ReadAllLines(Path.Combine(dir, "L3.SCR")))
                End Sub)
     End Sub
 
