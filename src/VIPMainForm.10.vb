@@ -277,10 +277,11 @@ Partial Public Class VIPMainForm
         End If
 
         ' The bundled benchmark files can never be overwritten. The test is an exact,
-        ' case-sensitive match on the full path, so this list must track the paths the benchmark
-        ' menu handlers build. FileInVIP is already set at this point, so it keeps the benchmark
-        ' name.
-        If FileInVIP = VIPDir + "\L003.VIP" Or FileInVIP = VIPDir + "\L004B.VIP" Or FileInVIP = VIPDir + "\L008.VIP" Or FileInVIP = VIPDir + "\L008FX.VIP" Or FileInVIP = VIPDir + "\L011-KEA91-11.VIP" Or FileInVIP = VIPDir + "\L012PD.VIP" Or FileInVIP = VIPDir + "\L020.VIP" Or FileInVIP = VIPDir + "\L028.VIP" Or FileInVIP = VIPDir + "\L050.VIP" Or FileInVIP = VIPDir + "\L075.VIP" Or FileInVIP = VIPDir + "\L100.VIP" Or FileInVIP = VIPDir + "\L125A.VIP" Or FileInVIP = VIPDir + "\L125B.VIP" Then
+        ' case-sensitive match on the full path, with / and \ taken alike, so this list must track
+        ' the paths the benchmark menu handlers build. FileInVIP is already set at this point, so
+        ' it keeps the benchmark name.
+        Dim SavedFile As String = Replace(FileInVIP, "/", "\"), BenchDir As String = Replace(VIPDir, "/", "\")
+        If SavedFile = BenchDir + "\L003.VIP" Or SavedFile = BenchDir + "\L004B.VIP" Or SavedFile = BenchDir + "\L008.VIP" Or SavedFile = BenchDir + "\L008FX.VIP" Or SavedFile = BenchDir + "\L011-KEA91-11.VIP" Or SavedFile = BenchDir + "\L012PD.VIP" Or SavedFile = BenchDir + "\L020.VIP" Or SavedFile = BenchDir + "\L028.VIP" Or SavedFile = BenchDir + "\L050.VIP" Or SavedFile = BenchDir + "\L075.VIP" Or SavedFile = BenchDir + "\L100.VIP" Or SavedFile = BenchDir + "\L125A.VIP" Or SavedFile = BenchDir + "\L125B.VIP" Then
             MsgBox("A Benchmark problem cannot be modified. Please save with another name.")
             Exit Sub
         End If

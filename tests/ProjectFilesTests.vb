@@ -44,6 +44,24 @@ Public Class ProjectFilesTests
     End Sub
 
     <Fact>
+    Public Sub SaveAsRefusesABenchmarksFileAndLeavesItUnchanged()
+        Ui.Run(Sub()
+                   Dim f = Ui.NewProject()
+                   f.mnuL3.PerformClick()
+                   RALBEVOCore.MatrixFlow(1, 2) = 99
+                   Dim benchmark = Path.Combine(Environment.CurrentDirectory, "L003.VIP")
+                   Dim before = File.ReadAllBytes(benchmark)
+                   Ui.Answers.Enqueue(benchmark)
+                   ' the dialog's own question whether to replace the file
+                   Ui.Answers.Enqueue("OK")
+                   f.mnuSaveAs.PerformClick()
+                   Assert.Equal("A Benchmark problem cannot be modified. Please save with another name.", Ui.Messages.Last())
+                   Assert.Equal(before, File.ReadAllBytes(benchmark))
+                   Assert.True(File.Exists(SaveAs(f, "L3 edited.VIP")))
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub OpenBringsBackTheSavedProject()
         Ui.Run(Sub()
                    Dim f = Ui.ThreeModules()
