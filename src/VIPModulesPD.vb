@@ -86,11 +86,13 @@ Public Class VIPModulesPD
 
     ''' <summary>
     ''' Draw and DComboUpdate do nothing while FormLoading is True, so the first real picture
-    ''' appears here. This runs on every activation and recomputes both points from the current
-    ''' combo selections.
+    ''' appears here, when the dialog is first shown (Mono raises no activation without a window
+    ''' manager). This runs on every activation and recomputes both points from the current
+    ''' combo selections, after the points on screen are kept, so a custom point stays where it is.
     ''' </summary>
-    Private Sub ModulesPD_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
+    Private Sub ModulesPD_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated, MyBase.Shown
         If FormLoading Then Exit Sub
+        If IBUSPD > 0 Then Call ModuleSave()
         Call DComboUpdate()
         Call PComboUpdate()
         Call DrawGrid()
@@ -183,7 +185,7 @@ Public Class VIPModulesPD
             Case 6 : PUXValue = U : PUYValue = V / 2.0! 'Center of Right Side
             Case 7 : PUXValue = U / 2.0! : PUYValue = V 'Center of Top Side
             Case 8 : PUXValue = 0.0! : PUYValue = V / 2.0! 'Center of Left Side
-            Case 9 : PUXValue = RALBEVOCore.BlocksDatTmp(IBUSPD, 7) : PUYValue = RALBEVOCore.BlocksDatTmp(IBUSPD, 8) 'Using values from Combo2 data
+            Case 9 : PUXValue = RALBEVOCore.BlocksDatTmp(IBUSPD, 5) : PUYValue = RALBEVOCore.BlocksDatTmp(IBUSPD, 6) 'Custom: the stored pick-up point
         End Select
         Call DrawGrid() : Call Draw()
     End Sub
@@ -219,7 +221,7 @@ Public Class VIPModulesPD
             Case 6 : DUXValue = U : DUYValue = V / 2.0! 'Center of Right Side
             Case 7 : DUXValue = U / 2.0! : DUYValue = V 'Center of Top Side
             Case 8 : DUXValue = 0.0! : DUYValue = V / 2.0! 'Center of Left Side
-            Case 9 : DUXValue = RALBEVOCore.BlocksDatTmp(IBUSPD, 5) : DUYValue = RALBEVOCore.BlocksDatTmp(IBUSPD, 6) 'Using values from Combo1 data
+            Case 9 : DUXValue = RALBEVOCore.BlocksDatTmp(IBUSPD, 7) : DUYValue = RALBEVOCore.BlocksDatTmp(IBUSPD, 8) 'Custom: the stored drop-off point
         End Select
         Call DrawGrid() : Call Draw()
     End Sub

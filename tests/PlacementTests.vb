@@ -32,6 +32,8 @@ Public Class PlacementTests
                    Dim length = RALBEVOCore.BlocksDat(3, 3), width = RALBEVOCore.BlocksDat(3, 4)
                    Ui.Answers.Enqueue(New Action(Of Form)(Sub(d)
                                                              Dim pd = CType(d, VIPModulesPD)
+                                                             ' the module is drawn as the dialog is shown
+                                                             Assert.Equal("Module 3", pd.Label9.Text)
                                                              pd.PickCombo.SelectedIndex = 3
                                                              pd.DropCombo.SelectedIndex = 5
                                                              pd.ButtonOK.PerformClick()
@@ -45,6 +47,50 @@ Public Class PlacementTests
                                                          End Sub))
                    f.ToolStripButtonPD.PerformClick()
                    Assert.Equal(length, RALBEVOCore.BlocksDat(3, 5))
+               End Sub)
+    End Sub
+
+    ''' <summary>Drags the pick (or drop) triangle of the PD Points dialog onto the point (x, y).</summary>
+    Private Shared Sub Drag(ByVal pd As VIPModulesPD, ByVal pick As Boolean, ByVal x As Single, ByVal y As Single)
+        Dim hidden = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic
+        Dim field = Function(name As String) pd.GetType().GetField(name, hidden).GetValue(pd)
+        Dim draw = CType(field("DrawPD"), WelsalioDrawLine), size = CSng(field("DxTri"))
+        Dim tipX = CSng(field(If(pick, "XTriPDrawn", "XTriDDrawn"))), tipY = CSng(field(If(pick, "YTriPDrawn", "YTriDDrawn")))
+        Dim mouse = Sub(handler As String, px As Single, py As Single) GetType(Control).GetMethod(handler, hidden).Invoke(pd.P,
+                        {New MouseEventArgs(MouseButtons.Left, 1, CInt(draw.PixelsX(px)), CInt(draw.PixelsY(py)), 0)})
+        ' the pick triangle hangs below its tip, the drop triangle stands above it
+        mouse("OnMouseDown", tipX, tipY + If(pick, -size / 2, size / 2))
+        mouse("OnMouseUp", x, y)
+    End Sub
+
+    <Fact>
+    Public Sub CustomPickAndDropPointsKeepTheirPlacesThroughAnActivationAndReachTheEngine()
+        Ui.Run(Sub()
+                   Dim f = Ui.NewProject()
+                   f.mnuL8.PerformClick()
+                   Dim activate = Sub(d As Form) d.GetType().GetMethod("OnActivated", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(d, {EventArgs.Empty})
+                   ' dragged, then activated before OK; then shown again, activated and OK
+                   Ui.Answers.Enqueue(New Action(Of Form)(Sub(d)
+                                                             Dim pd = CType(d, VIPModulesPD)
+                                                             pd.DisplayCombo.SelectedIndex = 1
+                                                             Drag(pd, True, 1, 0)
+                                                             Drag(pd, False, 3, 4)
+                                                             Assert.Equal(9, pd.PickCombo.SelectedIndex)
+                                                             activate(pd)
+                                                             pd.ButtonOK.PerformClick()
+                                                         End Sub))
+                   f.buttonPDPoints.PerformClick()
+                   Ui.Answers.Enqueue(New Action(Of Form)(Sub(d)
+                                                             Dim pd = CType(d, VIPModulesPD)
+                                                             pd.DisplayCombo.SelectedIndex = 1
+                                                             activate(pd)
+                                                             pd.ButtonOK.PerformClick()
+                                                         End Sub))
+                   f.buttonPDPoints.PerformClick()
+                   Assert.Equal({1.0F, 0.0F, 3.0F, 4.0F}, Enumerable.Range(5, 4).Select(Function(c) RALBEVOCore.BlocksDat(2, c)).ToArray())
+                   f.FinishButton.PerformClick()
+                   ' the engine read them from the .INP and hands them back from the centre of the 4 by 5 module
+                   Assert.Equal({-1.0F, -2.5F, 1.0F, 1.5F}, {RALBEVOCore.XYPICK(2, 1), RALBEVOCore.XYPICK(2, 2), RALBEVOCore.XYDROP(2, 1), RALBEVOCore.XYDROP(2, 2)})
                End Sub)
     End Sub
 
