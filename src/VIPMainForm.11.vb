@@ -436,6 +436,7 @@ Partial Public Class VIPMainForm
             For I = idCurrentModuleMainForm To Nblocks
                 LoadDataGridRow(I - 1)
             Next
+            DrawModule()
 
             toolTipMain.SetToolTip(ButtonCreate, "Create new (Module:" + Str(Nblocks + 1) + ")")
             labelToolTipPictureBox.Text = "Total Modules:" + Str(Nblocks)
