@@ -280,8 +280,7 @@ Partial Public Class VIPMainForm
         ' case-sensitive match on the full path, with / and \ taken alike, so this list must track
         ' the paths the benchmark menu handlers build. FileInVIP is already set at this point, so
         ' it keeps the benchmark name.
-        Dim SavedFile As String = Replace(FileInVIP, "/", "\"), BenchDir As String = Replace(VIPDir, "/", "\")
-        If SavedFile = BenchDir + "\L003.VIP" Or SavedFile = BenchDir + "\L004B.VIP" Or SavedFile = BenchDir + "\L008.VIP" Or SavedFile = BenchDir + "\L008FX.VIP" Or SavedFile = BenchDir + "\L011-KEA91-11.VIP" Or SavedFile = BenchDir + "\L012PD.VIP" Or SavedFile = BenchDir + "\L020.VIP" Or SavedFile = BenchDir + "\L028.VIP" Or SavedFile = BenchDir + "\L050.VIP" Or SavedFile = BenchDir + "\L075.VIP" Or SavedFile = BenchDir + "\L100.VIP" Or SavedFile = BenchDir + "\L125A.VIP" Or SavedFile = BenchDir + "\L125B.VIP" Then
+        If IsBenchmarkFile(FileInVIP) Then
             MsgBox("A Benchmark problem cannot be modified. Please save with another name.")
             Exit Sub
         End If
@@ -295,6 +294,15 @@ Partial Public Class VIPMainForm
 Savefileerror:
         FileSaveError = True
     End Sub
+
+    ''' <summary>
+    ''' True for the path of a bundled benchmark in the program's folder, with / and \ taken alike.
+    ''' </summary>
+    Private Function IsBenchmarkFile(ByVal FileName As String) As Boolean
+        Dim SavedFile As String = Replace(FileName, "/", "\"), BenchDir As String = Replace(VIPDir, "/", "\")
+        Return SavedFile = BenchDir + "\L003.VIP" Or SavedFile = BenchDir + "\L004B.VIP" Or SavedFile = BenchDir + "\L008.VIP" Or SavedFile = BenchDir + "\L008FX.VIP" Or SavedFile = BenchDir + "\L011-KEA91-11.VIP" Or SavedFile = BenchDir + "\L012PD.VIP" Or SavedFile = BenchDir + "\L020.VIP" Or SavedFile = BenchDir + "\L028.VIP" Or SavedFile = BenchDir + "\L050.VIP" Or SavedFile = BenchDir + "\L075.VIP" Or SavedFile = BenchDir + "\L100.VIP" Or SavedFile = BenchDir + "\L125A.VIP" Or SavedFile = BenchDir + "\L125B.VIP"
+    End Function
+
     Private Sub mnuOpen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButtonOpen.Click, mnuOpen.Click
         FileOpenError = False
         SavePreviousProject()

@@ -541,8 +541,7 @@ Partial Public Class VIPMainForm
                 ' These are exact string comparisons against VIPDir plus a backslash and the file
                 ' name, with / and \ taken alike. A benchmark opened through a path spelled
                 ' differently does not match.
-                Dim SavedFile As String = Replace(FileInVIP, "/", "\"), BenchDir As String = Replace(VIPDir, "/", "\")
-                If SavedFile = BenchDir & "\L003.VIP" Or SavedFile = BenchDir & "\L004B.VIP" Or SavedFile = BenchDir & "\L008.VIP" Or SavedFile = BenchDir & "\L008FX.VIP" Or SavedFile = BenchDir & "\L011-KEA91-11.VIP" Or SavedFile = BenchDir & "\L012PD.VIP" Or SavedFile = BenchDir & "\L020.VIP" Or SavedFile = BenchDir & "\L028.VIP" Or SavedFile = BenchDir & "\L050.VIP" Or SavedFile = BenchDir & "\L075.VIP" Or SavedFile = BenchDir & "\L100.VIP" Or SavedFile = BenchDir & "\L125A.VIP" Or SavedFile = BenchDir & "\L125B.VIP" Then
+                If IsBenchmarkFile(FileInVIP) Then
                     MsgBox("A Benchmark problem cannot be modified. Please save with another name.")
                     ' ICancel 1 keeps the form open, so the user can save under another name.
                     ICancel = 1
