@@ -315,11 +315,11 @@ Partial Public Class VIPMainForm
     End Sub
 
     ''' <summary>
-    ''' Closes the stream, restores the cursors and progress bar and sets FileOpenError; every
-    ''' caller exits right after, since no further read may follow.
+    ''' Closes the stream when one is given, restores the cursors and progress bar and sets
+    ''' FileOpenError; every caller exits right after, since no further read may follow.
     ''' </summary>
     Private Sub RejectVIPFile(ByVal FSt As FileStream)
-        FSt.Close()
+        If FSt IsNot Nothing Then FSt.Close()
         PictureBox1.Cursor = Cursors.SizeAll
         Cursor = Cursors.Default
         ToolStripProgressBar1.Value = 0

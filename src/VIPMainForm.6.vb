@@ -190,14 +190,9 @@ Partial Public Class VIPMainForm
 ErrorMessage:
         Exit Sub
 NotAProjectFile:
-        ' A file that does not read as a project ends here, as RejectVIPFile ends one of the
-        ' newer format.
+        ' A file that does not read as a project ends here, as one of the newer format does.
         FileClose(1)
-        PictureBox1.Cursor = Cursors.SizeAll
-        Cursor = Cursors.Default
-        ToolStripProgressBar1.Value = 0
-        MsgBox("Input data file: " & FileInVIP & " is not a valid project file.")
-        FileOpenError = True
+        RejectVIPFile(Nothing)
     End Sub
 
     Sub DrawModule()
