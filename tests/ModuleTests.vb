@@ -27,7 +27,7 @@ Public Class ModuleTests
                    Assert.Equal(8.0F, RALBEVOCore.BlocksDat(2, 3))
                    Assert.Equal("8", CStr(f.DataGridView1.Item(5, 1).Value))
                    ' the drawing shows the module now current, 8 long, and not the deleted one, 6 long
-                   Dim draw = CType(GetType(VIPMainForm).GetField("Draw", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(f), WelsalioDrawLine)
+                   Dim draw = CType(GetType(VIPMainForm).GetField("Draw", Ui.Hidden).GetValue(f), WelsalioDrawLine)
                    Dim top = CType(f.PictureBox1.Image, Drawing.Bitmap).GetPixel(CInt(draw.PixelsX(7)), CInt(draw.PixelsY(2)))
                    Assert.Equal(Drawing.Color.Black.ToArgb(), top.ToArgb())
                    f.buttonNext.PerformClick()

@@ -1,4 +1,3 @@
-Imports System.Reflection
 Imports VIPMILAVEL
 
 Public Class OutsideProgramsTests
@@ -41,8 +40,7 @@ Public Class OutsideProgramsTests
     Public Sub ABannerClickOpensTheVendorsSiteInTheBrowser()
         Ui.Run(Sub()
                    Dim f = Ui.MainForm()
-                   Dim click = GetType(VIPMainForm).GetMethod("pictureBanner_Click", BindingFlags.Instance Or BindingFlags.NonPublic)
-                   Assert.Equal("www.vendor.example", Started("IExplore", Sub() click.Invoke(f, {f.pictureBanner, EventArgs.Empty})))
+                   Assert.Equal("www.vendor.example", Started("IExplore", Sub() Ui.Raise(f.pictureBanner, "OnClick", EventArgs.Empty)))
                End Sub)
     End Sub
 

@@ -52,12 +52,11 @@ Public Class PlacementTests
 
     ''' <summary>Drags the pick (or drop) triangle of the PD Points dialog onto the point (x, y).</summary>
     Private Shared Sub Drag(ByVal pd As VIPModulesPD, ByVal pick As Boolean, ByVal x As Single, ByVal y As Single)
-        Dim hidden = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic
-        Dim field = Function(name As String) pd.GetType().GetField(name, hidden).GetValue(pd)
+        Dim field = Function(name As String) pd.GetType().GetField(name, Ui.Hidden).GetValue(pd)
         Dim draw = CType(field("DrawPD"), WelsalioDrawLine), size = CSng(field("DxTri"))
         Dim tipX = CSng(field(If(pick, "XTriPDrawn", "XTriDDrawn"))), tipY = CSng(field(If(pick, "YTriPDrawn", "YTriDDrawn")))
-        Dim mouse = Sub(handler As String, px As Single, py As Single) GetType(Control).GetMethod(handler, hidden).Invoke(pd.P,
-                        {New MouseEventArgs(MouseButtons.Left, 1, CInt(draw.PixelsX(px)), CInt(draw.PixelsY(py)), 0)})
+        Dim mouse = Sub(handler As String, px As Single, py As Single) Ui.Raise(pd.P, handler,
+                        New MouseEventArgs(MouseButtons.Left, 1, CInt(draw.PixelsX(px)), CInt(draw.PixelsY(py)), 0))
         ' the pick triangle hangs below its tip, the drop triangle stands above it
         mouse("OnMouseDown", tipX, tipY + If(pick, -size / 2, size / 2))
         mouse("OnMouseUp", x, y)
@@ -68,7 +67,6 @@ Public Class PlacementTests
         Ui.Run(Sub()
                    Dim f = Ui.NewProject()
                    f.mnuL8.PerformClick()
-                   Dim activate = Sub(d As Form) d.GetType().GetMethod("OnActivated", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(d, {EventArgs.Empty})
                    ' dragged, then activated before OK; then shown again, activated and OK
                    Ui.Answers.Enqueue(New Action(Of Form)(Sub(d)
                                                              Dim pd = CType(d, VIPModulesPD)
@@ -76,14 +74,14 @@ Public Class PlacementTests
                                                              Drag(pd, True, 1, 0)
                                                              Drag(pd, False, 3, 4)
                                                              Assert.Equal(9, pd.PickCombo.SelectedIndex)
-                                                             activate(pd)
+                                                             Ui.Raise(pd, "OnActivated", EventArgs.Empty)
                                                              pd.ButtonOK.PerformClick()
                                                          End Sub))
                    f.buttonPDPoints.PerformClick()
                    Ui.Answers.Enqueue(New Action(Of Form)(Sub(d)
                                                              Dim pd = CType(d, VIPModulesPD)
                                                              pd.DisplayCombo.SelectedIndex = 1
-                                                             activate(pd)
+                                                             Ui.Raise(pd, "OnActivated", EventArgs.Empty)
                                                              pd.ButtonOK.PerformClick()
                                                          End Sub))
                    f.buttonPDPoints.PerformClick()

@@ -128,7 +128,7 @@ Public Class ProjectFilesTests
     End Sub
 
     Private Shared Sub Hover(ByVal c As Control)
-        GetType(Control).GetMethod("OnMouseEnter", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(c, {EventArgs.Empty})
+        Ui.Raise(c, "OnMouseEnter", EventArgs.Empty)
     End Sub
 
     <Fact>

@@ -8,7 +8,7 @@ Public Class StartTests
                    VIPMILAVEL.My.MyProject.Forms.VIPMainForm = Nothing
                    VIPMILAVEL.RALBEVOCore.Nblocks = 0
                    Dim app As New VIPMILAVEL.My.MyApplication()
-                   Dim create As MethodInfo = app.GetType().GetMethod("OnCreateMainForm", BindingFlags.Instance Or BindingFlags.NonPublic)
+                   Dim create As MethodInfo = app.GetType().GetMethod("OnCreateMainForm", Ui.Hidden)
                    create.Invoke(app, Nothing)
                    Dim f As VIPMILAVEL.VIPMainForm = Ui.MainForm()
                    Assert.Same(f, app.GetType().GetProperty("MainForm", BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(app))

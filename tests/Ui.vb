@@ -17,7 +17,7 @@ Public Module Ui
     Private Owner As Control
     Private ReadOnly Busy As New HashSet(Of Form)
     Private Failure As Exception
-    Private Const Hidden As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic
+    Public Const Hidden As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic
 
     Public Sub Run(ByVal body As Action)
         If Owner Is Nothing Then
@@ -112,11 +112,15 @@ Public Module Ui
         End If
     End Sub
 
+    ''' <summary>Raises an event of a control through its own On... handler, as the control does.</summary>
+    Public Sub Raise(ByVal c As Control, ByVal handler As String, ByVal e As EventArgs)
+        c.GetType().GetMethod(handler, Hidden).Invoke(c, {e})
+    End Sub
+
     ''' <summary>A click on a cell of a grid, as the grid reports it.</summary>
     Public Sub ClickCell(ByVal grid As DataGridView, ByVal column As Integer, ByVal row As Integer)
         grid.CurrentCell = grid.Item(column, row)
-        GetType(DataGridView).GetMethod("OnCellMouseClick", Hidden).Invoke(grid,
-            {New DataGridViewCellMouseEventArgs(column, row, 1, 1, New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0))})
+        Raise(grid, "OnCellMouseClick", New DataGridViewCellMouseEventArgs(column, row, 1, 1, New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0)))
     End Sub
 
     ''' <summary>Types text into a cell of a grid and leaves it.</summary>
