@@ -92,9 +92,8 @@ Public Class VIPDistance
     Private Sub buttonAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles buttonAdd.Click
         Dim MsgTxt As String
 
-        ' Compares display text; both lists are filled from the same Str values, so equal text
-        ' means the same module.
-        If Me.comboModuleI.Text = Me.comboModuleJ.Text Then
+        ' Compares the numbers, so a typed "2" and the listed " 2" are the same module.
+        If Val(Me.comboModuleI.Text) = Val(Me.comboModuleJ.Text) Then
             MsgBox(" Module I and module J must be different.")
             Exit Sub
         End If
@@ -102,6 +101,10 @@ Public Class VIPDistance
         Dim i As Integer = Val(Me.comboModuleI.Text)
         Dim j As Integer = Val(Me.comboModuleJ.Text)
         Dim DistMax As Single = Val(Me.textUB.Text)
+        If i < 1 Or i > RALBEVOCore.Nblocks Or j < 1 Or j > RALBEVOCore.Nblocks Then
+            MsgBox("Module I and module J must be numbers from 1 to" & Str(RALBEVOCore.Nblocks) & ".")
+            Exit Sub
+        End If
 
         Dim perimeterAllowed As Single = (RALBEVOCore.BlocksDat(i, 3) + RALBEVOCore.BlocksDat(j, 3)) / 2
         Dim areaAllowed As Single = (RALBEVOCore.BlocksDat(i, 4) + RALBEVOCore.BlocksDat(j, 4)) / 2

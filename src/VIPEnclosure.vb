@@ -17,14 +17,15 @@ Public Class VIPEnclosure
         ' A stored ratio of 0.0 means no desired aspect ratio (None).
         If 0.0 = RalbeVoEnclosure Then
             Me.radioNone.Checked = True
-            ' Checking radioNone leaves the box as it is, so it is cleared and disabled here.
+            ' Checking radioNone clears the box only when it was not checked before, so it is cleared
+            ' and disabled here.
             Me.textEnclosureAR.Text = ""
             Me.textEnclosureAR.Enabled = False
         Else
             Me.radioEnclosureAR.Checked = True
             ' Must follow the line above: checking the radio runs its handler, which puts "1.0" in
-            ' the box, and this replaces it with the stored ratio.
-            Me.textEnclosureAR.Text = CStr(RalbeVoEnclosure)
+            ' the box, and this replaces it with the stored ratio. Str writes "." as Val reads it.
+            Me.textEnclosureAR.Text = Trim(Str(RalbeVoEnclosure))
         End If
 
         Me.GroupBox1.Visible = True
@@ -59,7 +60,7 @@ Public Class VIPEnclosure
 
     Private Sub radioNone_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles radioNone.CheckedChanged
 
-        If Me.radioNone.Checked = False Then
+        If Me.radioNone.Checked = True Then
             Me.textEnclosureAR.Enabled = False
             Me.textEnclosureAR.Text = ""
         End If
@@ -74,7 +75,7 @@ Public Class VIPEnclosure
 
     Private Sub radioEnclosureAR_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles radioEnclosureAR.CheckedChanged
 
-        If Me.radioNone.Checked = False Then
+        If Me.radioNone.Checked = True Then
             Me.textEnclosureAR.Enabled = False
             Me.textEnclosureAR.Enabled = False
             Me.textEnclosureAR.Text = ""

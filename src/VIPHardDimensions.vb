@@ -12,8 +12,8 @@ Public Class VIPHardDimensions
         End If
         ' Both checks pass before either value is stored, so a rejected entry leaves HardLength
         ' and HardWidth as they were.
-        HardLength = CSng(textHardModuleLength.Text)
-        HardWidth = CSng(textHardModuleWidth.Text)
+        HardLength = Val(textHardModuleLength.Text)
+        HardWidth = Val(textHardModuleWidth.Text)
         Me.Close()
     End Sub
 

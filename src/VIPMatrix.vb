@@ -14,7 +14,7 @@ Public Class VIPMatrix
     Dim ConTip, MatrixType As String
     Dim ToolT(1) As String
     Dim ReturnFromText1 As Boolean
-    Dim RowHeaderClicked As Boolean = True
+    Dim RowHeaderClicked As Boolean = False
     Dim ColumnHeaderClicked As Boolean = False
     Dim formloading As Boolean = False
     Dim Cancelled As Boolean = False
@@ -254,6 +254,8 @@ Public Class VIPMatrix
                 MatrixCost(IRow, JCol) = MatrixFlow(IRow, JCol) * MatrixUnit(IRow, JCol)
             Case 3
                 MatrixCost(IRow, JCol) = V
+                ' A unit cost of zero is the divisor here, so it becomes 1, as a decrement does.
+                If MatrixUnit(IRow, JCol) = 0 Then MatrixUnit(IRow, JCol) = 1
                 MatrixFlow(IRow, JCol) = MatrixCost(IRow, JCol) / MatrixUnit(IRow, JCol)
         End Select
     End Sub
@@ -344,9 +346,9 @@ Public Class VIPMatrix
         Dim IRow, JCol As Integer
         Dim Val1 As Single
 
-        ' RowHeaderClicked starts True and is never set True again, so the first mouse-up after
-        ' loading only clears these flags and changes no value.
-        If RowHeaderClicked = True Or ColumnHeaderClicked = True Then
+        ' A mouse-up on a row or column header (index -1) only clears these flags and changes no
+        ' value.
+        If RowHeaderClicked = True Or ColumnHeaderClicked = True Or e.RowIndex < 0 Or e.ColumnIndex < 0 Then
             'a mon grand chagrin jai pas trouvé le moyen le plus clean pour catcher le click sur un header alors ca me dupe plutot
             RowHeaderClicked = False
             ColumnHeaderClicked = False
@@ -450,7 +452,7 @@ Public Class VIPMatrix
         Dim bad As Boolean = False
 
         OpenFileDialog1.Filter = "VIP-RALBEVO input(*.VPM) |*.VPM"
-        OpenFileDialog1.ShowDialog()
+        If OpenFileDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
 
         ' The file name must be non-empty and must exist on disk.
         If OpenFileDialog1.FileName = "" Or Dir(OpenFileDialog1.FileName, FileAttribute.Directory) = "" Then
@@ -500,14 +502,13 @@ Public Class VIPMatrix
 
             If Option63.Checked = True Then
                 ' Reads triples of row, column and value until end of file. The mirrored write
-                ' happens only when symmetry is checked, and the zeroing at 939 affects only that
-                ' mirrored write.
+                ' happens only when symmetry is checked. A diagonal value is stored as 0.
                 While Not (EOF(1))
                     Input(1, iRow)
                     Input(1, jCol)
                     Input(1, V1)
-                    ConUpdate(iRow, jCol, V1)
                     If iRow = jCol Then V1 = 0
+                    ConUpdate(iRow, jCol, V1)
                     If CheckBox1.Checked = True Then ConUpdate(jCol, iRow, V1)
                 End While
             End If
@@ -517,13 +518,11 @@ Public Class VIPMatrix
                     For jCol = 1 To Nblocks
                         Input(1, V1)
                         If iRow = jCol Then V1 = 0
-                        ' Entries below the diagonal are stored at the transposed position.
-                        ' Because rows are read in order, each one overwrites the upper value read
-                        ' earlier at that position.
-                        If jCol < iRow Then
-                            ConUpdate(jCol, iRow, V1)
-                        Else
+                        ' Entries below the diagonal are read and ignored. Each entry on or above
+                        ' it is stored in both mirrored positions.
+                        If jCol >= iRow Then
                             ConUpdate(iRow, jCol, V1)
+                            ConUpdate(jCol, iRow, V1)
                         End If
                     Next jCol
                 Next iRow

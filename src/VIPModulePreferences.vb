@@ -278,6 +278,7 @@ Public Class VIPModulePreferences
 		RALBEVOCore.MinAspect = Val(textMinAR.Text)
 		RALBEVOCore.MaxAspect = Val(textMaxAR.Text)
 		formDiscreteAR.ShowDialog()
+		formDiscreteAR.Dispose()
 	End Sub
 
     
