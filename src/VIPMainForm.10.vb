@@ -265,7 +265,7 @@ Partial Public Class VIPMainForm
         If FileInVIP = "" Or SaveAsClicked = True Then
             'Open Unique User Dialog Box
             SaveFileDialog1.Filter = "VIP-RALBEVO input(*.VIP) |*.VIP"
-            SaveFileDialog1.ShowDialog()
+            If SaveFileDialog1.ShowDialog() <> DialogResult.OK Then GoTo Savefileerror
             'Save path returned from dialog
             If SaveFileDialog1.FileName = "" Then
                 GoTo Savefileerror
@@ -299,7 +299,7 @@ Savefileerror:
     ''' True for the path of a bundled benchmark in the program's folder, with / and \ taken alike.
     ''' </summary>
     Private Function IsBenchmarkFile(ByVal FileName As String) As Boolean
-        Dim SavedFile As String = Replace(FileName, "/", "\"), BenchDir As String = Replace(VIPDir, "/", "\")
+        Dim SavedFile As String = Replace(FileName, "/", "\"), BenchDir As String = Replace(VIPDir, "/", "\").TrimEnd("\"c)
         Return SavedFile = BenchDir + "\L003.VIP" Or SavedFile = BenchDir + "\L004B.VIP" Or SavedFile = BenchDir + "\L008.VIP" Or SavedFile = BenchDir + "\L008FX.VIP" Or SavedFile = BenchDir + "\L011-KEA91-11.VIP" Or SavedFile = BenchDir + "\L012PD.VIP" Or SavedFile = BenchDir + "\L020.VIP" Or SavedFile = BenchDir + "\L028.VIP" Or SavedFile = BenchDir + "\L050.VIP" Or SavedFile = BenchDir + "\L075.VIP" Or SavedFile = BenchDir + "\L100.VIP" Or SavedFile = BenchDir + "\L125A.VIP" Or SavedFile = BenchDir + "\L125B.VIP"
     End Function
 
@@ -309,7 +309,7 @@ Savefileerror:
         ' ICancel = 1 stops the open and keeps the current project loaded.
         If ICancel = 1 Then Exit Sub
         OpenFileDialog1.Filter = "VIP-RALBEVO input(*.VIP) |*.VIP"
-        OpenFileDialog1.ShowDialog()
+        If OpenFileDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
         If OpenFileDialog1.FileName <> "" Then
             FileInVIP = OpenFileDialog1.FileName
             ' Closes file number 1 in case it is still open from an earlier read.

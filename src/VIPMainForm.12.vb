@@ -298,7 +298,7 @@ Partial Public Class VIPMainForm
     Sub LoadDataGridRow2(ByVal IRow As Integer)
         OKGO = ConSym
         ' sets up Column headers
-        For I = 0 To 11
+        For I = dt.Columns.Count To 11
             Dim myColumn As New DataColumn
             dt.Columns.Add()
         Next I
@@ -310,7 +310,7 @@ Partial Public Class VIPMainForm
         dr = dt.NewRow()
         ' IRow is 0-based, while BlocksDat rows and the displayed id are 1-based.
         dr(0) = IRow + 1
-        If BlocksDat(IRow + 1, 16) = 0 Then dr(1) = "Hard" Else dr(1) = "Hard"
+        If BlocksDat(IRow + 1, 16) = 0 Then dr(1) = "Hard" Else dr(1) = "Soft"
         If BlocksDat(IRow + 1, 17) = 0 Then dr(2) = "Movable" Else dr(2) = "Anchored"
         ' A zero in column 13 means the orientation is not variable. It is shown as N/A when
         ' column 16 is positive and as Fixed otherwise.

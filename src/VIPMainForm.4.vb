@@ -530,8 +530,9 @@ Partial Public Class VIPMainForm
                 ' Save data
                 If (FileInVIP = "" Or SaveAsClicked = True) Then
                     SaveFileDialog1.Filter = "VIP-RALBEVO input(*.VIP) |*.VIP"
-                    SaveFileDialog1.ShowDialog()
-                    If SaveFileDialog1.FileName = "" Then
+                    If SaveFileDialog1.ShowDialog() <> DialogResult.OK Or SaveFileDialog1.FileName = "" Then
+                        ' A canceled dialog keeps the form open, as Cancel on the prompt does.
+                        ICancel = 1
                         Exit Sub
                     Else
                         FileInVIP = SaveFileDialog1.FileName
@@ -549,6 +550,8 @@ Partial Public Class VIPMainForm
                 End If
 
                 SavePL0120517(FileInVIP)
+                ' A failed write has shown its message and left ProjectSaved False: the form stays.
+                If ProjectSaved = False Then ICancel = 1
 
             ElseIf response = vbCancel Then
                 ' Cancel stops the close. No, in contrast, falls through and leaves ICancel at 0.
@@ -558,8 +561,9 @@ Partial Public Class VIPMainForm
         Exit Sub
 
 SavingProblem:
-        ' Any run-time error in the prompt or the save lands here. It is only recorded in
-        ' FileSaveError, and ICancel keeps the value it had when the error was raised.
+        ' Any run-time error in the prompt or the save lands here. It is recorded in FileSaveError,
+        ' and ICancel 1 keeps the form open.
         FileSaveError = True
+        ICancel = 1
     End Sub
 End Class

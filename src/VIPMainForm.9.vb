@@ -47,13 +47,14 @@ Partial Public Class VIPMainForm
         End If
 
         ' CurRow is a form field that CellValueChanged also uses as the target row, so it has to
-        ' be set here before any edit starts.
-        If DataGridView1.CurrentCell.RowIndex <> CurRow Then
-            CurRow = DataGridView1.CurrentCell.RowIndex
+        ' be set here before any edit starts. A right click does not move the current cell, so
+        ' the clicked cell is taken from e.
+        If e.RowIndex <> CurRow Then
+            CurRow = e.RowIndex
             ' data grid row has changed
         End If
 
-        DataGridViewcell = DataGridView1.CurrentCell
+        DataGridViewcell = DataGridView1.Item(e.ColumnIndex, e.RowIndex)
         CurCol = e.ColumnIndex
 
         Select Case CurCol

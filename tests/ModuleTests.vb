@@ -80,12 +80,19 @@ Public Class ModuleTests
                    Assert.Equal(1.0F, RALBEVOCore.BlocksDat(1, 16))
                    Ui.Answers.Enqueue(New Action(Of Form)(Sub(d)
                                                              Dim dims = CType(d, VIPHardDimensions)
-                                                             dims.textHardModuleLength.Text = "5"
+                                                             dims.textHardModuleLength.Text = "5 m"
                                                              dims.textHardModuleWidth.Text = "6"
                                                              dims.ButtonSave.PerformClick()
                                                          End Sub))
                    Ui.ClickCell(f.DataGridView1, 1, 0)
                    Assert.Equal({0.0F, 5.0F, 6.0F}, {RALBEVOCore.BlocksDat(1, 16), RALBEVOCore.BlocksDat(1, 3), RALBEVOCore.BlocksDat(1, 4)})
+                   ' a right click counts down the AR set of the soft row clicked, not of the current cell
+                   For Each c In {1, 11, 11}
+                       Ui.ClickCell(f.DataGridView1, c, 0)
+                   Next
+                   Ui.ClickCell(f.DataGridView1, 11, 1)
+                   Ui.Raise(f.DataGridView1, "OnCellMouseClick", New DataGridViewCellMouseEventArgs(11, 0, 1, 1, New MouseEventArgs(MouseButtons.Right, 1, 1, 1, 0)))
+                   Assert.Equal(1.0F, RALBEVOCore.BlocksDat(1, 12))
                    ' Mobility and Orientation toggle
                    Ui.ClickCell(f.DataGridView1, 3, 1)
                    Assert.Equal(1.0F, RALBEVOCore.BlocksDat(2, 13))
@@ -94,6 +101,7 @@ Public Class ModuleTests
                    ' Output Mode locks the table
                    f.ButtonExpandDataGrid.PerformClick()
                    Assert.Equal("Squeeze Table", f.ButtonExpandDataGrid.Text)
+                   Ui.Answers.Enqueue("No")
                    f.mnuL3.PerformClick()
                    f.FinishButton.PerformClick()
                    Ui.Messages.Clear()

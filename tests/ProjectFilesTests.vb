@@ -39,6 +39,11 @@ Public Class ProjectFilesTests
                    f.ButtonCreate.PerformClick()
                    f.mnuSave.PerformClick()
                    Assert.True(New FileInfo(file).Length > size)
+                   ' a canceled Save As writes nothing
+                   size = New FileInfo(file).Length
+                   f.ButtonCreate.PerformClick()
+                   f.mnuSaveAs.PerformClick()
+                   Assert.Equal(size, New FileInfo(file).Length)
                    Assert.Empty(Ui.Messages)
                End Sub)
     End Sub
@@ -58,6 +63,18 @@ Public Class ProjectFilesTests
                    Assert.Equal("A Benchmark problem cannot be modified. Please save with another name.", Ui.Messages.Last())
                    Assert.Equal(before, File.ReadAllBytes(benchmark))
                    Assert.True(File.Exists(SaveAs(f, "L3 edited.VIP")))
+                   ' nor is it saved when the program's folder ends in a separator
+                   Dim folder = RALBEVOCore.VIPDir
+                   RALBEVOCore.VIPDir = folder & "\"
+                   Try
+                       f.mnuL3.PerformClick()
+                       RALBEVOCore.MatrixFlow(1, 2) = 99
+                       f.mnuSave.PerformClick()
+                   Finally
+                       RALBEVOCore.VIPDir = folder
+                   End Try
+                   Assert.Equal("A Benchmark problem cannot be modified. Please save with another name.", Ui.Messages.Last())
+                   Assert.Equal(before, File.ReadAllBytes(benchmark))
                End Sub)
     End Sub
 
@@ -79,6 +96,10 @@ Public Class ProjectFilesTests
                    Assert.Equal(4.0F, RALBEVOCore.MatrixFlow(1, 3))
                    Assert.Equal(2.5F, RALBEVOCore.MatrixUnit(1, 3))
                    Assert.Equal(1.5F, RALBEVOCore.RalbeVoEnclosure)
+                   ' a canceled Open keeps the project as it is
+                   RALBEVOCore.BlocksDat(2, 3) = 9
+                   f.mnuOpen.PerformClick()
+                   Assert.Equal(9.0F, RALBEVOCore.BlocksDat(2, 3))
                    Assert.Empty(Ui.Messages)
                End Sub)
     End Sub
@@ -175,7 +196,13 @@ Public Class ProjectFilesTests
                    f.mnuExit.PerformClick()
                    Ui.Answers.Enqueue("Cancel")
                    f.Close()
-                   Assert.Equal({"Save previous project?", "Save previous project?"}, Ui.Messages)
+                   ' Yes, then a canceled save dialog, keeps it too, and so does a save that fails
+                   Ui.Answers.Enqueue("Yes")
+                   f.Close()
+                   RALBEVOCore.FileInVIP = Path.Combine(Path.GetTempPath(), "no-such-folder", "p.VIP")
+                   Ui.Answers.Enqueue("Yes")
+                   f.Close()
+                   Assert.Equal({"Save previous project?", "Save previous project?", "Save previous project?", "Save previous project?", "Unable to save all data. Unknown I/O error. File may be read-only."}, Ui.Messages)
                    Assert.True(f.Visible)
                    Assert.Equal(3, RALBEVOCore.Nblocks)
                End Sub)
