@@ -432,45 +432,45 @@ Module RALBEVOCore
 
         Dim XL As Double = CDbl(X)
         Dim Incr As Double = CDbl(Inc)
-        XL = XL / Incr
+        XL = Math.Round(XL / Incr)
         Dim XS As Single = CSng(XL * Incr)
         Return XS
 
     End Function
 
-    Public Sub FURLUR(ByVal F As Integer, ByVal L As Integer, ByVal FUR As Integer, ByVal LUR As Integer)
+    Public Sub FURLUR(ByVal F As String, ByVal L As String, ByRef FUR As Integer, ByRef LUR As Integer)
 
         FUR = 0
         LUR = 0
         Select Case F
-            Case CInt("KiloNewton")
+            Case "KiloNewton"
                 FUR = 1
-            Case CInt("Newton")
+            Case "Newton"
                 FUR = 2
-            Case CInt("KilogramForce")
+            Case "KilogramForce"
                 FUR = 3
-            Case CInt("Pound")
+            Case "Pound"
                 FUR = 4
-            Case CInt("Kip")
+            Case "Kip"
                 FUR = 5
         End Select
 
         Select Case L
-            Case CInt("meters")
+            Case "meters"
                 LUR = 1
-            Case CInt("cm")
+            Case "cm"
                 LUR = 2
-            Case CInt("mm")
+            Case "mm"
                 LUR = 3
-            Case CInt("feet")
+            Case "feet"
                 LUR = 4
-            Case CInt("inches")
+            Case "inches"
                 LUR = 5
         End Select
 
     End Sub
 
-    Public Sub CalColSize(ByVal xd As Single, ByVal Factor As Single)
+    Public Sub CalColSize(ByRef xd As Single, ByVal Factor As Single)
 
         Dim IC As Short
 
@@ -484,7 +484,7 @@ Module RALBEVOCore
 
     End Sub
 
-    Public Sub CAlColDrawSize(ByVal ColumnDrawSize As Single)
+    Public Sub CAlColDrawSize(ByRef ColumnDrawSize As Single)
 
         Dim IC As Short, LSZ As Single
 
@@ -579,7 +579,6 @@ Module RALBEVOCore
             Call XYPD(J, X2, Y2, x4, y4, x3, y3, IPDJ)
             Call OBJSUB00(xx1, yy1, x4, y4, IOBJ, TOV1)
             Call OBJSUB00(x3, y3, xx2, yy2, IOBJ, TOV2)
-            End
         End If
 
     End Sub
@@ -621,7 +620,7 @@ Module RALBEVOCore
         Input(3, PlotFileHeader)
         ' Any header other than PLOT, including the INVALID marker written by PlotFileINVALID,
         ' rejects the file before any layout value is changed.
-        If PlotFileHeader <> "PLOT" Then PlotFileOK = False : Exit Sub
+        If PlotFileHeader <> "PLOT" Then PlotFileOK = False : FileClose(3) : Exit Sub
 
         Dim I As Short, XmpCriter As Single, IMPZ As Short
         If NBoundaryBlocks = 0 Then
@@ -822,7 +821,7 @@ VIPKFError:
         Dim XO, YO As Single
 
         BlocksDat(CInt(ClusterID), 18) = ClusterID
-        For ICL = 1 To Nblocks - 1
+        For ICL = 1 To Nblocks
             If BlocksDat(ICL, 17) >= 2.0 Then
                 NCL = 0
                 For IC = 1 To Nblocks
@@ -885,7 +884,7 @@ VIPKFError:
         PrintLine(1, (RalbeVoEnclosure))
 
         For JJ = 1 To Nblocks
-            WriteLine(1, II, BlocksPadding(JJ, 1), BlocksPadding(JJ, 2), BlocksPadding(JJ, 3), BlocksPadding(JJ, 4))
+            WriteLine(1, JJ, BlocksPadding(JJ, 1), BlocksPadding(JJ, 2), BlocksPadding(JJ, 3), BlocksPadding(JJ, 4))
             For II = 0 To 16
                 Write(1, BlocksDat(JJ, II))
             Next
@@ -1263,7 +1262,7 @@ PL0ERR: MsgBox("Unable to save all data. Unknown I/O error. File may be read-onl
 
     End Sub
 
-    Public Sub DeleteSort(ByVal Array1() As Single, ByVal NArray As Integer, ByVal TermToDelete As Integer)
+    Public Sub DeleteSort(ByVal Array1() As Single, ByRef NArray As Integer, ByVal TermToDelete As Integer)
 
         Dim IDelete As Integer
 

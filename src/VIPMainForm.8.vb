@@ -66,7 +66,7 @@ Partial Public Class VIPMainForm
 
             ' The view is widened so every boundary vertex stays visible.
             If NBoundaryBlocks > 0 Then
-                For I = 2 To NUsersColumn
+                For I = 1 To NUsersColumn
                     If ColumnsXY(I, 1) < PictureBoxInstance.xMin Then PictureBoxInstance.xMin = ColumnsXY(I, 1)
                     If ColumnsXY(I, 2) < PictureBoxInstance.yMin Then PictureBoxInstance.yMin = ColumnsXY(I, 2)
                     If ColumnsXY(I, 1) > PictureBoxInstance.xMax Then PictureBoxInstance.xMax = ColumnsXY(I, 1)

@@ -370,10 +370,10 @@ Public Class VIPOptimalOutput
             DrawOptimalOutput.yMax = 50
         End If
 
-        ' Widen the view so that boundary vertices 2 to NUsersColumn fall inside it.
+        ' Widen the view so that boundary vertices 1 to NUsersColumn fall inside it.
         If NBoundaryBlocks > 0 Then
             Dim k As Integer
-            For I = 2 To NUsersColumn
+            For I = 1 To NUsersColumn
                 If ColumnsXY(I, 1) < DrawOptimalOutput.xMin Then
                     DrawOptimalOutput.xMin = ColumnsXY(I, 1)
                 End If
@@ -585,6 +585,7 @@ Public Class VIPOptimalOutput
             yMd = XYdim(IBUSOptDisplay, 2)
             ' During a drag, outlines go straight to the screen graphics; MouseUp restores the
             ' bitmap graphics.
+            DrawOptimalOutput.graFix.Dispose()
             DrawOptimalOutput.graFix = pictureP.CreateGraphics()
             DrawMovingCounter = 0
         End If
@@ -605,7 +606,7 @@ Public Class VIPOptimalOutput
             pictureP.Cursor = Cursors.PanNorth
             Label1.Text = "Click and drag to pan through the display."
         Else
-            Label1.Text = "Click and drag to move module " & IBUSOptDisplay & ". See how it affects the cost."
+            Label1.Text = "Click and drag to move module " & IBUS & ". See how it affects the cost."
             pictureP.Cursor = Cursors.Cross
         End If
         If Not PMouseDown Then Exit Sub
@@ -672,6 +673,7 @@ Public Class VIPOptimalOutput
         ' graFix was pointed at the screen in MouseDown, so it is pointed back at the bitmap here.
         ' This must happen before the anchored-module exit below, or later drawing would stay on
         ' the screen surface. A pan drag exits earlier and never switched graFix.
+        DrawOptimalOutput.graFix.Dispose()
         DrawOptimalOutput.graFix = Graphics.FromImage(DrawOptimalOutput.bmp)
         If BlocksDat(IBUSOptDisplay, 17) > 0 Then Exit Sub
         Dim Xmn, Ymn As Single
@@ -1058,7 +1060,7 @@ Public Class VIPOptimalOutput
 
 
     Private Sub ButtonExportDisplayedLayout_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonExportDisplayedLayout.Click
-        SaveFileDialog1.ShowDialog()
+        If SaveFileDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
         If SaveFileDialog1.FileName = "" Then Exit Sub
         ' Closing file number 1 first makes sure it is free before it is opened for output.
         FileClose(1)

@@ -117,9 +117,11 @@ Public Class WelsalioDrawLine
         pY1 = PixelsY(y1)
         pY2 = PixelsY(y2)
         graFix.DrawLine(drawPen, pX1, pY1, pX2, pY2)
+        drawPen.Dispose()
 
     End Sub
     Public Sub Rectangle(ByVal x1 As Single, ByVal y1 As Single, ByVal x2 As Single, ByVal y2 As Single)
+        If drawPenR IsNot Nothing Then drawPenR.Dispose()
         drawPenR = New Pen(penColor, lineWidth)
         drawPenR.DashStyle = Style
 
@@ -219,6 +221,7 @@ Public Class WelsalioDrawLine
         For i = 0 To height Step 0.5
             graFix.DrawLine(pPen, Px - i, Py + 2 * i, Px + i, Py + 2 * i)
         Next
+        pPen.Dispose()
 
     End Sub
     Public Sub TriangleD(ByVal x As Single, ByVal y As Single, ByVal height As Single, ByVal color As Color)
@@ -233,6 +236,7 @@ Public Class WelsalioDrawLine
         For i = height To 0 Step -0.5
             graFix.DrawLine(pPen, Px - i, Py - 2 * i, Px + i, Py - 2 * i)
         Next
+        pPen.Dispose()
 
     End Sub
 
@@ -290,7 +294,7 @@ Public Class WelsalioDrawLine
         X = SNAP(xMin - Deltax / 10.0F, gridSpacing)
         Y = SNAP(yMin - Deltay / 10.0F, gridSpacing)
         MaxX = SNAP(xMax + Deltax / 10.0F, gridSpacing)
-        MaxY = SNAP(yMax + Deltax / 10.0F, gridSpacing)
+        MaxY = SNAP(yMax + Deltay / 10.0F, gridSpacing)
 
         NoOfXGridLines = ((MaxX) - X) / gridSpacing
         NoOfYGridLines = ((MaxY) - Y) / gridSpacing
@@ -302,13 +306,13 @@ Public Class WelsalioDrawLine
         End If
 
         'draw the Xgrid
-        For i = 1 To NoOfXGridLines
+        For i = 1 To NoOfXGridLines + 1
             Line(X + ((i - 1) * gridSpacing), Y, X + ((i - 1) * gridSpacing), MaxY)
 
         Next i
 
         'draw the ygrid
-        For i = 1 To NoOfYGridLines
+        For i = 1 To NoOfYGridLines + 1
             Line(X, Y + ((i - 1) * gridSpacing), MaxX, Y + ((i - 1) * gridSpacing))
 
         Next i

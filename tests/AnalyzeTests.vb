@@ -29,6 +29,10 @@ Public Class AnalyzeTests
                                                              Ui.Answers.Enqueue(exported)
                                                              a.ButtonExportDisplayedLayout.PerformClick()
                                                              a.buttonRestore.PerformClick()
+                                                             ' a second export, canceled, leaves the file as it was
+                                                             Dim first = File.ReadAllText(exported)
+                                                             a.ButtonExportDisplayedLayout.PerformClick()
+                                                             Assert.Equal(first, File.ReadAllText(exported))
                                                              ' onto module 2: refused
                                                              a.ToolStripTextMove.Text = CStr(RALBEVOCore.XYcen(1, 1) - RALBEVOCore.XYcen(2, 1))
                                                              a.ToolStripButtonLeft.PerformClick()
@@ -73,6 +77,12 @@ Public Class AnalyzeTests
                                                              import("radioLLC", "1,0,0" & vbCrLf & "2,50,0" & vbCrLf & "3,100,0" & vbCrLf)
                                                              a.buttonImportLayout.PerformClick()
                                                              Assert.Equal({4.0F, 2.0F}, {RALBEVOCore.XYcen(1, 1), RALBEVOCore.XYcen(3, 2)})
+                                                             ' lines out of order, the second with the wrong area for module 1: refused, and module 1 keeps its place
+                                                             Dim before = {RALBEVOCore.XYcen(1, 1), RALBEVOCore.XYcen(1, 2), RALBEVOCore.XYdim(1, 1), RALBEVOCore.XYdim(1, 2)}
+                                                             import("radioLLUR", "2,50,0,54,12" & vbCrLf & "1,20,20,28,29" & vbCrLf & "3,100,0,112,4" & vbCrLf)
+                                                             a.buttonImportLayout.PerformClick()
+                                                             Assert.Contains("Import aborted." & vbLf & "Input data has wrong area for module  1", Ui.Messages)
+                                                             Assert.Equal(before, {RALBEVOCore.XYcen(1, 1), RALBEVOCore.XYcen(1, 2), RALBEVOCore.XYdim(1, 1), RALBEVOCore.XYdim(1, 2)})
                                                              import("radioLLC", "the first module goes left" & vbCrLf)
                                                              a.buttonImportLayout.PerformClick()
                                                              a.buttonExit.PerformClick()

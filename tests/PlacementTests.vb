@@ -21,6 +21,23 @@ Public Class PlacementTests
                    ' anchored and placed
                    Assert.True(RALBEVOCore.BlocksDat(2, 17) >= 2)
                    Assert.Equal("10", CStr(f.DataGridView1.Item(7, 1).Value))
+                   ' all three anchored in a row, touching: when the dialog opens again they make one
+                   ' cluster, the continuous one
+                   Ui.ClickCell(f.DataGridView1, 2, 0)
+                   Ui.ClickCell(f.DataGridView1, 2, 2)
+                   Ui.Answers.Enqueue(New Action(Of Form)(Sub(d)
+                                                             Dim anchor = CType(d, VIPAnchor)
+                                                             For Each row In {0, 2}
+                                                                 Ui.Type(anchor.DataGridViewAnchor, 3, row, CStr(5 + 5 * row))
+                                                                 Ui.Type(anchor.DataGridViewAnchor, 4, row, "20")
+                                                                 anchor.ButtonPlaceSelected.PerformClick()
+                                                             Next
+                                                             anchor.buttonOK.PerformClick()
+                                                         End Sub))
+                   f.buttonPlacement.PerformClick()
+                   Ui.Answers.Enqueue(New Action(Of Form)(Sub(d) CType(d, VIPAnchor).buttonOK.PerformClick()))
+                   f.buttonPlacement.PerformClick()
+                   Assert.Equal({3.0F, 3.0F, 3.0F}, {RALBEVOCore.BlocksDat(1, 17), RALBEVOCore.BlocksDat(2, 17), RALBEVOCore.BlocksDat(3, 17)})
                    Assert.Empty(Ui.Messages)
                End Sub)
     End Sub
