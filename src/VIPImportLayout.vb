@@ -29,7 +29,7 @@ Public Class VIPImportLayout
         If radioLLUR.Checked = True Then LayoutImportFormat = 4
         If radioLLCD.Checked = True Then LayoutImportFormat = 5
         If radioCentriodD.Checked = True Then LayoutImportFormat = 6
-        OpenFileDialog1.ShowDialog()
+        If OpenFileDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
         thisName = OpenFileDialog1.FileName
 
 
@@ -37,8 +37,7 @@ Public Class VIPImportLayout
         ' Dir with FileAttribute.Directory returns "" for a path that does not exist, so a missing
         ' file ends the import without a message.
         If Dir(thisName, FileAttribute.Directory) = "" Then Exit Sub
-        ' Closing file number 1 first frees it if an earlier import aborted on a wrong area, since
-        ' that path exits without closing the file.
+        ' Closing file number 1 first frees it if it is still open from an earlier read.
         FileClose(1)
         FileOpen(1, thisName, OpenMode.Input)
 
@@ -106,30 +105,26 @@ Public Class VIPImportLayout
                         'input corner coords
                         If BlocksDat(Blocks_THIS, 17) = 0 Then
 
-                            ' Only corners 1 and 3 (lower left and upper right) are used. Corners
-                            ' 2 and 4 are read just to move past them. For example, (0,0) and
-                            ' (6,4) give the centre (3,2).
-                            XYcen(Blocks_THIS, 1) = (IBLKRN(3) + IBLKRN(1)) / 2
-                            XYcen(Blocks_THIS, 2) = (BLKCRN(3) + BLKCRN(1)) / 2
-
-                            If BlocksDat(Blocks_THIS, 16) = 1 Or BlocksDat(I, 13) = 0 Then
-
-                                XYdim(Blocks_THIS, 1) = IBLKRN(3) - IBLKRN(1)
-
-                                XYdim(Blocks_THIS, 2) = BLKCRN(3) - BLKCRN(1)
-
-                                BLKAREA = XYdim(Blocks_THIS, 1) * XYdim(Blocks_THIS, 2)
-
-
+                            If BlocksDat(Blocks_THIS, 16) = 1 Or BlocksDat(Blocks_THIS, 13) = 0 Then
+                                BLKAREA = (IBLKRN(3) - IBLKRN(1)) * (BLKCRN(3) - BLKCRN(1))
                                 ' The tolerance is 0.1% of the stored area in column 9. With an
                                 ' area of 2000 the tolerance is 2, so 40 x 50.1 = 2004 is
                                 ' rejected. Modules already updated earlier in the file keep their
                                 ' new values.
                                 If Math.Abs(BLKAREA - BlocksDat(Blocks_THIS, 9)) > BlocksDat(Blocks_THIS, 9) / 1000 Then
-                                    MsgBox("Import aborted." & vbLf & "Input data has wrong area for module " & Str(I))
+                                    MsgBox("Import aborted." & vbLf & "Input data has wrong area for module " & Str(Blocks_THIS))
+                                    FileClose(1)
                                     Exit Sub
                                 End If
+                                XYdim(Blocks_THIS, 1) = IBLKRN(3) - IBLKRN(1)
+                                XYdim(Blocks_THIS, 2) = BLKCRN(3) - BLKCRN(1)
                             End If
+
+                            ' Only corners 1 and 3 (lower left and upper right) are used. Corners
+                            ' 2 and 4 are read just to move past them. For example, (0,0) and
+                            ' (6,4) give the centre (3,2).
+                            XYcen(Blocks_THIS, 1) = (IBLKRN(3) + IBLKRN(1)) / 2
+                            XYcen(Blocks_THIS, 2) = (BLKCRN(3) + BLKCRN(1)) / 2
 
 
                         End If
@@ -157,21 +152,19 @@ Public Class VIPImportLayout
                         'input corner coords
                         If BlocksDat(Blocks_THIS, 17) = 0 Then
 
-                            XYcen(Blocks_THIS, 1) = (IBLKRN(3) + IBLKRN(1)) / 2
-                            XYcen(Blocks_THIS, 2) = (BLKCRN(3) + BLKCRN(1)) / 2
-
-                            If BlocksDat(Blocks_THIS, 16) = 1 Or BlocksDat(I, 13) = 0 Then
-                                XYdim(Blocks_THIS, 1) = IBLKRN(3) - IBLKRN(1)
-                                XYdim(Blocks_THIS, 2) = BLKCRN(3) - BLKCRN(1)
-
-                                BLKAREA = XYdim(Blocks_THIS, 1) * XYdim(Blocks_THIS, 2)
-
-
+                            If BlocksDat(Blocks_THIS, 16) = 1 Or BlocksDat(Blocks_THIS, 13) = 0 Then
+                                BLKAREA = (IBLKRN(3) - IBLKRN(1)) * (BLKCRN(3) - BLKCRN(1))
                                 If Math.Abs(BLKAREA - BlocksDat(Blocks_THIS, 9)) > BlocksDat(Blocks_THIS, 9) / 1000 Then
-                                    MsgBox("Import aborted." & vbLf & "Input data has wrong area for module " & Str(I))
+                                    MsgBox("Import aborted." & vbLf & "Input data has wrong area for module " & Str(Blocks_THIS))
+                                    FileClose(1)
                                     Exit Sub
                                 End If
+                                XYdim(Blocks_THIS, 1) = IBLKRN(3) - IBLKRN(1)
+                                XYdim(Blocks_THIS, 2) = BLKCRN(3) - BLKCRN(1)
                             End If
+
+                            XYcen(Blocks_THIS, 1) = (IBLKRN(3) + IBLKRN(1)) / 2
+                            XYcen(Blocks_THIS, 2) = (BLKCRN(3) + BLKCRN(1)) / 2
 
 
                         End If
@@ -196,24 +189,21 @@ Public Class VIPImportLayout
 
                         If BlocksDat(Blocks_THIS, 17) = 0 Then
 
+                            If BlocksDat(Blocks_THIS, 16) = 1 Or BlocksDat(Blocks_THIS, 13) = 0 Then
+                                BLKAREA = (IBLKRN(3)) * (BLKCRN(3))
+                                If Math.Abs(BLKAREA - BlocksDat(Blocks_THIS, 9)) > BlocksDat(Blocks_THIS, 9) / 1000 Then
+                                    MsgBox("Import aborted." & vbLf & "Input data has wrong area for module " & Str(Blocks_THIS))
+                                    FileClose(1)
+                                    Exit Sub
+                                End If
+                                XYdim(Blocks_THIS, 1) = IBLKRN(3)
+                                XYdim(Blocks_THIS, 2) = BLKCRN(3)
+                            End If
+
                             ' In this format the 4th and 5th items are length and width, so X1=10
                             ' and L=6 give Xc=13. Division binds before the addition.
                             XYcen(Blocks_THIS, 1) = IBLKRN(1) + IBLKRN(3) / 2
                             XYcen(Blocks_THIS, 2) = BLKCRN(1) + BLKCRN(3) / 2
-
-                            If BlocksDat(Blocks_THIS, 16) = 1 Or BlocksDat(I, 13) = 0 Then
-
-                                XYdim(Blocks_THIS, 1) = IBLKRN(3)
-                                XYdim(Blocks_THIS, 2) = BLKCRN(3)
-
-                                BLKAREA = XYdim(Blocks_THIS, 1) * XYdim(Blocks_THIS, 2)
-
-
-                                If Math.Abs(BLKAREA - BlocksDat(Blocks_THIS, 9)) > BlocksDat(Blocks_THIS, 9) / 1000 Then
-                                    MsgBox("Import aborted." & vbLf & "Input data has wrong area for module " & Str(I))
-                                    Exit Sub
-                                End If
-                            End If
 
 
                         End If
@@ -236,23 +226,21 @@ Public Class VIPImportLayout
 
                         If BlocksDat(Blocks_THIS, 17) = 0 Then
 
+                            If BlocksDat(Blocks_THIS, 16) = 1 Or BlocksDat(Blocks_THIS, 13) = 0 Then
+                                BLKAREA = (IBLKRN(3)) * (BLKCRN(3))
+                                If Math.Abs(BLKAREA - BlocksDat(Blocks_THIS, 9)) > BlocksDat(Blocks_THIS, 9) / 1000 Then
+                                    MsgBox("Import aborted." & vbLf & "Input data has wrong area for module " & Str(Blocks_THIS))
+                                    FileClose(1)
+                                    Exit Sub
+                                End If
+                                XYdim(Blocks_THIS, 1) = IBLKRN(3)
+                                XYdim(Blocks_THIS, 2) = BLKCRN(3)
+                            End If
+
                             ' In this format the first two items are the centroid itself, and the
                             ' last two are the dimensions.
                             XYcen(Blocks_THIS, 1) = IBLKRN(1)
                             XYcen(Blocks_THIS, 2) = BLKCRN(1)
-
-                            If BlocksDat(Blocks_THIS, 16) = 1 Or BlocksDat(I, 13) = 0 Then
-
-                                XYdim(Blocks_THIS, 1) = IBLKRN(3)
-                                XYdim(Blocks_THIS, 2) = BLKCRN(3)
-
-                                BLKAREA = XYdim(Blocks_THIS, 1) * XYdim(Blocks_THIS, 2)
-
-                                If Math.Abs(BLKAREA - BlocksDat(Blocks_THIS, 9)) > BlocksDat(Blocks_THIS, 9) / 1000 Then
-                                    MsgBox("Import aborted." & vbLf & "Input data has wrong area for module " & Str(I))
-                                    Exit Sub
-                                End If
-                            End If
 
 
                         End If
