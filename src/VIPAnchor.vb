@@ -72,6 +72,8 @@ Public Class VIPAnchor
         FormLoading = True
         idSelectedAnchoredModule = idCurrentModuleMainForm
         CreateAnchoredModulesGridRow()
+        ' A module that is not anchored has no row: the first anchored module, in row 0, is taken.
+        If BlocksDat17(idSelectedAnchoredModule) = 0 Then idSelectedAnchoredModule = Val(RowsAnchor(0).Item(0))
         'arrange the screen
         'initialize labels
         drawAnchor = New WelsalioDrawLine(pictureAnchor)
@@ -616,6 +618,11 @@ Public Class VIPAnchor
         For I = 1 To 4
             BlocksDatTmp(idSelectedAnchoredModule, I) = temp(I)
         Next I
+        ' The grid row is the source for Place, so it gets the restored values too.
+        With DataGridViewAnchor.Item(3, IRowForIBLK(idSelectedAnchoredModule)) : .Value = Str(temp(1)) : End With
+        With DataGridViewAnchor.Item(4, IRowForIBLK(idSelectedAnchoredModule)) : .Value = Str(temp(2)) : End With
+        With DataGridViewAnchor.Item(1, IRowForIBLK(idSelectedAnchoredModule)) : .Value = Str(temp(3)) : End With
+        With DataGridViewAnchor.Item(2, IRowForIBLK(idSelectedAnchoredModule)) : .Value = Str(temp(4)) : End With
         DrawAnchoredLayout()
         buttonUndo.Enabled = False
     End Sub

@@ -119,6 +119,7 @@ Public Class VIPModulePadding
         If comboModule.Items.Count = 0 Then
             MsgBox("Padding can be applied only to hard modules that don't flip." & vbLf & "No such modules exist.", MsgBoxStyle.OkOnly)
             Me.Dispose()
+            Exit Sub
         Else
             ' This fires SelectedValueChanged, which loads the module without drawing because
             ' FormLoading is still True.
@@ -219,7 +220,7 @@ Public Class VIPModulePadding
 
         ' With no size, a message is drawn in place of the module.
         If X1 <= 0 Or Y1 <= 0 Then
-            Str1 = "Enter data for module " & I
+            Str1 = "Enter data for module " & IBUSPAD
             drawModPad.Text(Str1, (XMax + XMin) / 2, (YMax + YMin) / 2)
             Return
         End If
@@ -328,16 +329,16 @@ Public Class VIPModulePadding
             ds4 = Math.Abs(xE - (RPad + DimX))
             ' The tests run in order B, T, L, R, and a later match overwrites an earlier one, so
             ' near a corner L or R wins.
-            If ds1 < Tol And xE > -LPad And xE < LPad + DimX + RPad Then
+            If ds1 < Tol And xE > -LPad And xE < DimX + RPad Then
                 Side = "B"
             End If
-            If ds2 < Tol And xE > -LPad And xE < LPad + DimX + RPad Then
+            If ds2 < Tol And xE > -LPad And xE < DimX + RPad Then
                 Side = "T"
             End If
-            If ds3 < Tol And yE > -BPad And yE < BPad + DimY + TPad Then
+            If ds3 < Tol And yE > -BPad And yE < DimY + TPad Then
                 Side = "L"
             End If
-            If ds4 < Tol And yE > -BPad And yE < BPad + DimY + TPad Then
+            If ds4 < Tol And yE > -BPad And yE < DimY + TPad Then
                 Side = "R"
             End If
             If Side = "L" Or Side = "R" Then
@@ -555,8 +556,8 @@ Public Class VIPModulePadding
         Next I
 
 
-        ' PaddingPresent is only ever set to True here. When no module has padding, it keeps
-        ' whatever value it had.
+        ' PaddingPresent is True when any module has padding, and False when none has.
+        PaddingPresent = False
         For I = 1 To Nblocks
             If BlocksPadding(I, 1) > 0 Or BlocksPadding(I, 2) > 0 Or _
                BlocksPadding(I, 3) > 0 Or BlocksPadding(I, 4) > 0 _

@@ -21,6 +21,17 @@ Public Class PlacementTests
                    ' anchored and placed
                    Assert.True(RALBEVOCore.BlocksDat(2, 17) >= 2)
                    Assert.Equal("10", CStr(f.DataGridView1.Item(7, 1).Value))
+                   ' module 1, current, is not anchored: a click on empty space places the anchored
+                   ' module 2 there
+                   Ui.ClickCell(f.DataGridView1, 0, 0)
+                   Ui.Answers.Enqueue(New Action(Of Form)(Sub(d)
+                                                             Dim anchor = CType(d, VIPAnchor)
+                                                             Dim draw = CType(GetType(VIPAnchor).GetField("drawAnchor", Ui.Hidden).GetValue(anchor), WelsalioDrawLine)
+                                                             Ui.Raise(anchor.pictureAnchor, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, CInt(draw.PixelsX(30)), CInt(draw.PixelsY(30)), 0))
+                                                             anchor.buttonOK.PerformClick()
+                                                         End Sub))
+                   f.buttonPlacement.PerformClick()
+                   Assert.Equal({30.0F, 30.0F, 0.0F}, {RALBEVOCore.BlocksDat(2, 1), RALBEVOCore.BlocksDat(2, 2), RALBEVOCore.BlocksDat(1, 17)})
                    ' all three anchored in a row, touching: when the dialog opens again they make one
                    ' cluster, the continuous one
                    Ui.ClickCell(f.DataGridView1, 2, 0)
@@ -28,8 +39,8 @@ Public Class PlacementTests
                    Ui.Answers.Enqueue(New Action(Of Form)(Sub(d)
                                                              Dim anchor = CType(d, VIPAnchor)
                                                              For Each row In {0, 2}
-                                                                 Ui.Type(anchor.DataGridViewAnchor, 3, row, CStr(5 + 5 * row))
-                                                                 Ui.Type(anchor.DataGridViewAnchor, 4, row, "20")
+                                                                 Ui.Type(anchor.DataGridViewAnchor, 3, row, CStr(25 + 5 * row))
+                                                                 Ui.Type(anchor.DataGridViewAnchor, 4, row, "30")
                                                                  anchor.ButtonPlaceSelected.PerformClick()
                                                              Next
                                                              anchor.buttonOK.PerformClick()
