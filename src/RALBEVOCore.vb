@@ -1262,7 +1262,7 @@ PL0ERR: MsgBox("Unable to save all data. Unknown I/O error. File may be read-onl
 
     End Sub
 
-    Public Sub DeleteSort(ByVal Array1() As Single, ByRef NArray As Integer, ByVal TermToDelete As Integer)
+    Public Sub DeleteSort(ByVal Array1() As Single, ByRef NArray As Integer, ByVal TermToDelete As Single)
 
         Dim IDelete As Integer
 

@@ -22,7 +22,7 @@ Public Class VIPBoundary
     Dim ColumnsIY(50) As Single
     Dim ColumnsIX(50) As Single
     Dim ColumnIDByGridLoc(50, 50) As Integer
-    Dim ColumnsAdditional(50, 1) As Single
+    Dim ColumnsAdditional(50 * 50, 1) As Single
     Dim ColumnsDeleted(50) As Integer
     Dim LineDirection(50) As Integer
     Dim LineStartPoint As Integer
@@ -49,6 +49,8 @@ Public Class VIPBoundary
         drawBoundary = New WelsalioDrawLine(pictureBoundary)
 
         XYCenDim()
+        ' A saved outline comes back into the grid lines and map of this new form.
+        ReloadBoundaryData()
 
         If ComboBox1.Items.Count = 0 Then
             ComboBox1.Items.Add("Simple Rectangular Boundary")
@@ -328,9 +330,8 @@ Public Class VIPBoundary
                 XPrev = ColumnsXY(NUsersColumn - 1, 1)
                 YPrev = ColumnsXY(NUsersColumn - 1, 2)
                 'If previous and previous previous and this point appear on vertical/horizontal line, delete previous point
-                If (X = XPrevPrev And X = XPrev) Or (Y = YPrevPrev And Y = YPrev) Then
-                    ' ColumnDelete takes Integer parameters, so these Single coordinates are
-                    ' rounded to whole numbers before its exact-match lookup.
+                ' With a single point there is no point before the latest one.
+                If NUsersColumn > 1 And ((X = XPrevPrev And X = XPrev) Or (Y = YPrevPrev And Y = YPrev)) Then
                     ColumnDelete(XPrevPrev, YPrevPrev)
                 End If
             End If
@@ -767,7 +768,7 @@ CreateBlock:
             Col2 = ColumnID(ColumnsXSorted(1), ColumnsYSorted(NColumnLinesHorizontal))
             Col3 = ColumnID(ColumnsXSorted(NColumnLinesVertical), ColumnsYSorted(NColumnLinesHorizontal))
             Col4 = ColumnID(ColumnsXSorted(NColumnLinesVertical), ColumnsYSorted(1))
-            InsertBlock(Success, 1, 1, 1, NColumnLinesHorizontal)
+            InsertBlock(Success, 1, 1, NColumnLinesHorizontal, NColumnLinesVertical)
         End If
         'Boundary column must be boundary block
         For I = 1 To NColumnLinesVertical
@@ -935,7 +936,7 @@ CreateBlock:
     ''' Shifting the later rows down keeps the remaining points in outline order. An X or Y grid
     ''' line is dropped only when no remaining point uses it.
     ''' </summary>
-    Private Sub ColumnDelete(ByVal X As Integer, ByVal Y As Integer)
+    Private Sub ColumnDelete(ByVal X As Single, ByVal Y As Single)
         Dim IC As Integer
         Dim X1, Y1 As Single
         Dim IX, IY As Single
@@ -965,10 +966,7 @@ CreateBlock:
                 If K > 1 Then Exit For
             End If
         Next
-        If K = 0 Or NColumnsExisting = 0 Then
-            DeleteSort(ColumnsYSorted, NColumnLinesHorizontal, Y)
-            Exit Sub
-        End If
+        If K = 0 Or NColumnsExisting = 0 Then DeleteSort(ColumnsYSorted, NColumnLinesHorizontal, Y)
 
         For I = 1 To NMaxBoundaryPoints
             For J = 1 To NMaxBoundaryPoints
@@ -1625,6 +1623,8 @@ CreateBlock:
         ' NColumnsExisting must be 0 so the first ColumnInsert skips the duplicate lookup.
         NUsersColumn = 0
         NColumnsExisting = 0
+        NColumnLinesVertical = 0
+        NColumnLinesHorizontal = 0
         NBoundaryBlocks = 0
         NBoundaryBlocks = 0
         BoundaryClosedStatus = False
@@ -1650,6 +1650,8 @@ CreateBlock:
 
         NUsersColumn = 0
         NColumnsExisting = 0
+        NColumnLinesVertical = 0
+        NColumnLinesHorizontal = 0
         NBoundaryBlocks = 0
         NBoundaryBlocks = 0
         BoundaryClosedStatus = False

@@ -148,15 +148,31 @@ Public Class PlacementTests
                                                              b.ComboBox1.SelectedIndex = 0
                                                              b.TextBoxXLLC.Text = "0"
                                                              b.TextBoxYLLC.Text = "0"
-                                                             b.textRectangleWidth.Text = "40"
-                                                             b.textRectangleHeight.Text = "30"
-                                                             b.ButtonApplyKeyBoardInput.PerformClick()
+                                                             ' a first rectangle leaves no grid lines behind in the second
+                                                             For Each size In {"60", "40"}
+                                                                 b.textRectangleWidth.Text = size
+                                                                 b.textRectangleHeight.Text = "30"
+                                                                 b.ButtonApplyKeyBoardInput.PerformClick()
+                                                             Next
                                                              b.buttonOK.PerformClick()
                                                          End Sub))
                    f.buttonBoundary.PerformClick()
                    Assert.True(RALBEVOCore.BoundaryClosedStatus)
                    Assert.Equal(1, RALBEVOCore.NBoundaryBlocks)
                    Assert.Equal({0.0F, 0.0F, 40.0F, 30.0F}, Enumerable.Range(1, 4).Select(Function(c) RALBEVOCore.BoundaryBlocksDat(1, c)).ToArray())
+                   ' a composite outline clicked point by point, the second point on the first one's line x = 0
+                   Ui.Answers.Enqueue(New Action(Of Form)(Sub(d)
+                                                             Dim b = CType(d, VIPBoundary)
+                                                             b.ComboBox1.SelectedIndex = 1
+                                                             Dim draw = CType(GetType(VIPBoundary).GetField("drawBoundary", Ui.Hidden).GetValue(b), WelsalioDrawLine)
+                                                             For Each p In {New Drawing.PointF(0, 10), New Drawing.PointF(0, 40), New Drawing.PointF(50, 40), New Drawing.PointF(50, 10), New Drawing.PointF(0, 10)}
+                                                                 Ui.Raise(b.pictureBoundary, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, CInt(draw.PixelsX(p.X)), CInt(draw.PixelsY(p.Y)), 0))
+                                                             Next
+                                                             b.buttonOK.PerformClick()
+                                                         End Sub))
+                   f.buttonBoundary.PerformClick()
+                   Assert.True(RALBEVOCore.BoundaryClosedStatus)
+                   Assert.Equal({0.0F, 10.0F, 50.0F, 30.0F}, Enumerable.Range(1, 4).Select(Function(c) RALBEVOCore.BoundaryBlocksDat(1, c)).ToArray())
                    Assert.Empty(Ui.Messages)
                End Sub)
     End Sub
