@@ -19,15 +19,14 @@ Public Class VIPImportModules
         Dim arEntries As ArrayList
         Dim sngLenBound As Single
         Dim sngUprBound As Single
+        Dim intLineNumber As Integer = 0
 
-        OpenFileDialog1.ShowDialog()
+        If OpenFileDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
         strFileName = OpenFileDialog1.FileName
         If strFileName = "" Then
             Exit Sub
         End If
 
-        ' A cancelled dialog keeps the previous FileName rather than an empty one, so this
-        ' existence check is what ends the import then.
         If (Dir(strFileName, vbDirectory)) = "" Then Exit Sub
 
         ' FileOpen fails if file number 1 is still open, so it is closed first.
@@ -37,6 +36,7 @@ Public Class VIPImportModules
         Do While Not EOF(1)
 
             strTextLine = LineInput(1)
+            intLineNumber = intLineNumber + 1
             arEntries = New ArrayList
             arEntries.AddRange(strTextLine.Split(","c))
             ' Item count is commas plus one. For example "7,120,2" gives 3, read as serial, area
@@ -138,7 +138,7 @@ Public Class VIPImportModules
 
 HandlError:
 
-        MsgBox("Error in input data line number: " & Str(Nblocks + 1) & ". Make sure you have data on each line in correct format.")
+        MsgBox("Error in input data line number: " & Str(intLineNumber) & ". Make sure you have data on each line in correct format.")
         FileClose(1)
 
         Exit Sub

@@ -32,6 +32,7 @@ Partial Public Class VIPMainForm
         If OptionNorm1.Checked = True Then RalbeVoIOBJ = 2
         If OptionNorm2.Checked = True Then RalbeVoIOBJ = 3
         RalbeVoOrder = ComboBoxSeed.SelectedIndex
+        LoopSeedFlag = 0
         If RalbeVoOrder = -1 Then
             LoopSeedFlag = 1 '.................This flag is reset at the end of the optimization
         End If
@@ -237,6 +238,7 @@ Partial Public Class VIPMainForm
 #Region "Main call to optimization engine =RALBEVOfort.........................................................checked 8-4-2014"
         ' .................................A call to the optimization routine 'Optimize Module'
         TimerTests.Start() ' ...................................................Optimal design is computed
+        start = DateTime.Now ' ....................................The time answering the dialogs above is not counted
         Static MyArray(255) As Char
         For i = 0 To 255
             MyArray(i) = Mid(FileRALBEVO, i + 1)
