@@ -315,9 +315,10 @@ Public Class VIPExport
                 ' Places the label half a text height left of the centre and one full height below
                 ' it.
                 Call OutputNoBlanks(XYcen(I, 1) - XX / 2, XYcen(I, 2) - XX)
-                PrintLine(1)
-                ' Trimmed for the same reason as in OutputNoBlanks.
+                ' Trimmed for the same reason as in OutputNoBlanks. The height comes first, then a
+                ' blank line keeps the default rotation angle.
                 PrintLine(1, Trim(Str(XX)))
+                PrintLine(1)
                 PrintLine(1, Trim(Str(I)))
             End If
 

@@ -174,6 +174,7 @@ Public Class ProjectFilesTests
                                                              export.ButtonUnitCostMatrix.PerformClick()
                                                              export.ButtonCostMatrix.PerformClick()
                                                              Hover(export.ButtonExportACad)
+                                                             export.CheckModuleID.Checked = True
                                                              export.ButtonGenerate.PerformClick()
                                                              export.Close()
                                                          End Sub))
@@ -184,7 +185,12 @@ Public Class ProjectFilesTests
                    Assert.Equal(rows(RALBEVOCore.MatrixFlow), File.ReadAllLines(Path.Combine(dir, "L3-FlowMatrix.CSV")))
                    Assert.Equal(rows(RALBEVOCore.MatrixUnit), File.ReadAllLines(Path.Combine(dir, "L3-UnitCostMatrix.CSV")))
                    Assert.Equal(rows(RALBEVOCore.MatrixCost), File.ReadAllLines(Path.Combine(dir, "L3-CostMatrix.CSV")))
-                   Assert.Contains("LINE", File.ReadAllLines(Path.Combine(dir, "L3.SCR")))
+                   Dim script = File.ReadAllLines(Path.Combine(dir, "L3.SCR"))
+                   Assert.Contains("LINE", script)
+                   ' a module label: start point, height, the default rotation, the module number
+                   Dim text = Array.IndexOf(script, "TEXT")
+                   Assert.True(Val(script(text + 2)) > 0)
+                   Assert.Equal({"", "1"}, {script(text + 3), script(text + 4)})
                End Sub)
     End Sub
 
