@@ -16,6 +16,7 @@ Public Module Ui
     Public ReadOnly Messages As New List(Of String)
     Private Owner As Control
     Private ReadOnly Busy As New HashSet(Of Form)
+    Private ReadOnly Seen As New HashSet(Of Form)
     Private Failure As Exception
     Public Const Hidden As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic
 
@@ -71,6 +72,9 @@ Public Module Ui
     Private Sub Answer(ByVal sender As Object, ByVal e As EventArgs)
         Dim f As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(x) x.Visible AndAlso x.Modal AndAlso Not Busy.Contains(x))
         If f Is Nothing Then Return
+        ' A form is answered from the tick after the one that first sees it, when its modal loop
+        ' runs: an answer given before that can be lost.
+        If Seen.Add(f) Then Return
         Dim a As Object = If(Answers.Count > 0, Answers.Dequeue(), Nothing)
         Busy.Add(f)
         ' The answer runs from the message loop, not inside this tick, so that the timer ticks
