@@ -17,6 +17,7 @@ Public Module Ui
     Private Owner As Control
     Private ReadOnly Busy As New HashSet(Of Form)
     Private ReadOnly Seen As New HashSet(Of Form)
+    Private ReadOnly Given As New Dictionary(Of Form, Object)
     Private Failure As Exception
     Public Const Hidden As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic
 
@@ -74,8 +75,19 @@ Public Module Ui
         If f Is Nothing Then Return
         ' A form is answered from the tick after the one that first sees it, when its modal loop
         ' runs: an answer given before that can be lost.
-        If Seen.Add(f) Then Return
-        Dim a As Object = If(Answers.Count > 0, Answers.Dequeue(), Nothing)
+        If Seen.Add(f) Then
+            AddHandler f.VisibleChanged, Sub()
+                                             If f.Visible Then Return
+                                             Seen.Remove(f)
+                                             Given.Remove(f)
+                                         End Sub
+            Return
+        End If
+        ' A file dialog still open after its answer gets the same answer again: Mono's dialog can
+        ' miss it while it fills its list.
+        Dim a As Object = Nothing
+        If Not Given.TryGetValue(f, a) Then a = If(Answers.Count > 0, Answers.Dequeue(), Nothing)
+        If f.GetType().GetField("owner", Hidden) IsNot Nothing Then Given(f) = a
         Busy.Add(f)
         ' The answer runs from the message loop, not inside this tick, so that the timer ticks
         ' again and answers the dialogs that the answer itself opens.
