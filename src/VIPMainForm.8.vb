@@ -389,7 +389,7 @@ Partial Public Class VIPMainForm
         Dim C1 As Color
         ' The flag is raised while cells are written from code and lowered once the write is done.
         ReturnFromDataChange = True
-        If PlotFileOK = False Then Exit Sub
+        If PlotFileOK = False Then ReturnFromDataChange = False : Exit Sub
         ' IRow is the zero-based grid row, and IRow + 1 is the module index in XYdim and
         ' BlocksDat.
         c = DataGridView1.Item(5, IRow)
