@@ -190,7 +190,7 @@ Public Class VIPImportLayout
                         If BlocksDat(Blocks_THIS, 17) = 0 Then
 
                             If BlocksDat(Blocks_THIS, 16) = 1 Or BlocksDat(Blocks_THIS, 13) = 0 Then
-                                BLKAREA = (IBLKRN(3)) * (BLKCRN(3))
+                                BLKAREA = IBLKRN(3) * BLKCRN(3)
                                 If Math.Abs(BLKAREA - BlocksDat(Blocks_THIS, 9)) > BlocksDat(Blocks_THIS, 9) / 1000 Then
                                     MsgBox("Import aborted." & vbLf & "Input data has wrong area for module " & Str(Blocks_THIS))
                                     FileClose(1)
@@ -227,7 +227,7 @@ Public Class VIPImportLayout
                         If BlocksDat(Blocks_THIS, 17) = 0 Then
 
                             If BlocksDat(Blocks_THIS, 16) = 1 Or BlocksDat(Blocks_THIS, 13) = 0 Then
-                                BLKAREA = (IBLKRN(3)) * (BLKCRN(3))
+                                BLKAREA = IBLKRN(3) * BLKCRN(3)
                                 If Math.Abs(BLKAREA - BlocksDat(Blocks_THIS, 9)) > BlocksDat(Blocks_THIS, 9) / 1000 Then
                                     MsgBox("Import aborted." & vbLf & "Input data has wrong area for module " & Str(Blocks_THIS))
                                     FileClose(1)
