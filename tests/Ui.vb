@@ -76,11 +76,8 @@ Public Module Ui
         ' A form is answered from the tick after the one that first sees it, when its modal loop
         ' runs: an answer given before that can be lost.
         If Seen.Add(f) Then
-            AddHandler f.VisibleChanged, Sub()
-                                             If f.Visible Then Return
-                                             Seen.Remove(f)
-                                             Given.Remove(f)
-                                         End Sub
+            RemoveHandler f.VisibleChanged, AddressOf Forget
+            AddHandler f.VisibleChanged, AddressOf Forget
             Return
         End If
         ' A file dialog still open after its answer gets the same answer again: Mono's dialog can
@@ -101,6 +98,14 @@ Public Module Ui
                                                 Busy.Remove(f)
                                             End Try
                                         End Sub))
+    End Sub
+
+    ''' <summary>A form that is hidden is forgotten, so a dialog shown again counts as new.</summary>
+    Private Sub Forget(ByVal sender As Object, ByVal e As EventArgs)
+        Dim f As Form = sender
+        If f.Visible Then Return
+        Seen.Remove(f)
+        Given.Remove(f)
     End Sub
 
     Private Sub Reply(ByVal f As Form, ByVal a As Object)
