@@ -123,8 +123,19 @@ Public Module Ui
                 CType(dialog, FolderBrowserDialog).SelectedPath = a
                 CType(GetType(FolderBrowserDialog).GetField("okButton", Hidden).GetValue(dialog), Button).PerformClick()
             Else
-                CType(GetType(FileDialog).GetField("fileNameComboBox", Hidden).GetValue(dialog), ComboBox).Text = a
-                CType(GetType(FileDialog).GetField("openSaveButton", Hidden).GetValue(dialog), Button).PerformClick()
+                ' Mono's file view draws the pictures of its folder on a thread that holds a lock
+                ' while it waits for this one, and Open waits for that lock: Open is pressed with
+                ' the lock held here, else the still open dialog is answered again on a later tick.
+                Dim view As Object = GetType(FileDialog).GetField("mwfFileView", Hidden).GetValue(dialog)
+                Dim pictures As Object = view.GetType().GetField("thumbCreator", Hidden).GetValue(view)
+                Dim gate As Object = If(pictures Is Nothing, New Object(), pictures.GetType().GetField("lockobject", Hidden).GetValue(pictures))
+                If Not Monitor.TryEnter(gate) Then Return
+                Try
+                    CType(GetType(FileDialog).GetField("fileNameComboBox", Hidden).GetValue(dialog), ComboBox).Text = a
+                    CType(GetType(FileDialog).GetField("openSaveButton", Hidden).GetValue(dialog), Button).PerformClick()
+                Finally
+                    Monitor.Exit(gate)
+                End Try
             End If
         ElseIf TypeOf a Is Action(Of Form) Then
             CType(a, Action(Of Form))(f)
