@@ -27,6 +27,7 @@ Partial Public Class VIPMainForm
         Dim Item() As Integer
         Dim BR As BinaryReader
         Dim FSt As FileStream
+        On Error GoTo NotAProjectFile
 
         ToolStripProgressBar1.Value = 0
         buttonDelete.Enabled = True
@@ -312,11 +313,16 @@ Partial Public Class VIPMainForm
             Exit Sub
         End With
 
+NotAProjectFile:
+        ' A read past the end of a damaged file, or a seed order outside the list, ends here.
+        RejectVIPFile(FSt)
     End Sub
 
     ''' <summary>
     ''' Closes the stream when one is given, restores the cursors and progress bar and sets
-    ''' FileOpenError; every caller exits right after, since no further read may follow.
+    ''' FileOpenError; every caller exits right after, since no further read may follow. Nothing read
+    ''' from the file stays: the project starts anew as File > New starts it, which sets the seed
+    ''' list from RalbeVoOrder before it resets the order.
     ''' </summary>
     Private Sub RejectVIPFile(ByVal FSt As FileStream)
         If FSt IsNot Nothing Then FSt.Close()
@@ -325,6 +331,8 @@ Partial Public Class VIPMainForm
         ToolStripProgressBar1.Value = 0
         MsgBox("Input data file: " & FileInVIP & " is not a valid project file.")
         FileOpenError = True
+        Nblocks = 0 : RalbeVoOrder = 0
+        mnuNew_Click(Nothing, EventArgs.Empty)
     End Sub
 
 #End Region
