@@ -65,6 +65,7 @@ Public Class VIPImportModules
                 sngLenBound = arEntries(1)
                 If sngArea <= 0 Or sngLenBound <= 0 Then
                     MsgBox("Error in input data file. All dimensions must be positive.")
+                    GoTo HandlError
                 End If
                 ' Values are written to the row Nblocks names after CreateModule returns, so these
                 ' writes must follow that call.
@@ -81,6 +82,7 @@ Public Class VIPImportModules
                 sngLenBound = arEntries(2)
                 If sngArea <= 0 Or sngLenBound <= 0 Then
                     MsgBox("Error in input data file. All dimensions must be positive.")
+                    GoTo HandlError
                 End If
                 idCurrentModuleMainForm = Nblocks
                 VIPMainForm.CreateModule()
@@ -95,6 +97,7 @@ Public Class VIPImportModules
                 sngUprBound = arEntries(2)
                 If sngArea <= 0 Or sngLenBound <= 0 Or sngUprBound <= 0 Then
                     MsgBox("Error in input data file. Area and bounds on aspect ratios must be positive.")
+                    GoTo HandlError
                 End If
                 idCurrentModuleMainForm = Nblocks
                 VIPMainForm.CreateModule()
@@ -111,6 +114,7 @@ Public Class VIPImportModules
                 sngUprBound = arEntries(3)
                 If sngArea <= 0 Or sngLenBound <= 0 Or sngUprBound <= 0 Then
                     MsgBox("Error in input data file. Area and bounds on aspect ratios must be positive.")
+                    GoTo HandlError
                 End If
                 idCurrentModuleMainForm = Nblocks
                 VIPMainForm.CreateModule()
