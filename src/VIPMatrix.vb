@@ -321,6 +321,8 @@ Public Class VIPMatrix
             Celx = DataGridView2.Rows(JCol).Cells(IRow)
             Celx.Style.BackColor = Me.DataGridView2.BackgroundColor
         End If
+        ' A diagonal cell keeps the gray that GrayDiagonalCells gives it.
+        If IRow = JCol Then Cel.Style.BackColor = Color.LightGray
 
         MouseDownOK = False
 
@@ -450,6 +452,7 @@ Public Class VIPMatrix
         Dim V1 As Single
         Dim FileName As String
         Dim bad As Boolean = False
+        On Error GoTo ImportError
 
         OpenFileDialog1.Filter = "VIP-RALBEVO input(*.VPM) |*.VPM"
         If OpenFileDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
@@ -536,6 +539,14 @@ Public Class VIPMatrix
 
         End If
 
+        Exit Sub
+ImportError:
+        ' A file shorter than the chosen option reads, or an entry that is not a number, ends the
+        ' import here; the values read before it stay.
+        FileClose(1)
+        ConLoad()
+        MatrixHasBeenModifiedTmp = True
+        MsgBox("Error in input data file. Make sure it holds the values that the chosen import option reads.")
     End Sub
 
     Private Sub DataGridView2_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles DataGridView2.KeyUp
