@@ -36,6 +36,7 @@ Partial Public Class VIPMainForm
 
             e.Graphics.DrawString("VIP-RALBEVO 10 Project: " & Title & " (Module Data)", MyFont, myBrush, LocX + 110, LocY)
 
+            MyFont.Dispose() : myBrush.Dispose()
             MyFont = New Font("Arial", 10, FontStyle.Bold)
             myBrush = New SolidBrush(Color.Black)
 
@@ -56,6 +57,7 @@ Partial Public Class VIPMainForm
             Dim PgC1 As Integer = 0
             Dim PgC2 As Integer = 0
 
+            MyFont.Dispose() : myBrush.Dispose()
             MyFont = New Font("Arial", 10)
             myBrush = New SolidBrush(Color.Black)
 
@@ -98,6 +100,7 @@ Partial Public Class VIPMainForm
                 ' Stops at the last block, so the final page can hold fewer than PageLimit rows.
                 If (I >= Nblocks) Then Exit For
             Next I
+            MyFont.Dispose() : myBrush.Dispose()
 
             ' The counter advances before the HasMorePages test. With 50 blocks, after pages 1 and
             ' 2 prCount is 1 and 2, both <= pgLoc, so printing continues. After page 3 it is 3,
