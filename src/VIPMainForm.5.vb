@@ -321,8 +321,9 @@ NotAProjectFile:
     ''' <summary>
     ''' Closes the stream when one is given, restores the cursors and progress bar and sets
     ''' FileOpenError; every caller exits right after, since no further read may follow. Nothing read
-    ''' from the file stays: the project starts anew as File > New starts it, which sets the seed
-    ''' list from RalbeVoOrder before it resets the order.
+    ''' from the file stays: the project starts anew as File > New starts it. With no module counted
+    ''' New offers no save of the half-read project, and the order is 0 first because New sets the
+    ''' seed list from RalbeVoOrder before it resets the order.
     ''' </summary>
     Private Sub RejectVIPFile(ByVal FSt As FileStream)
         If FSt IsNot Nothing Then FSt.Close()
