@@ -1,5 +1,4 @@
 Imports System.Threading.Thread
-Imports System.Management
 
 Partial Public Class VIPMainForm
     Inherits System.Windows.Forms.Form

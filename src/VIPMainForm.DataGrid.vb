@@ -1,8 +1,4 @@
-Imports System.Data.SqlClient
 Imports VB = Microsoft.VisualBasic
-Imports System.Diagnostics.Process
-Imports System.Windows.Forms.VisualStyles.VisualStyleElement.ToolBar
-Imports System.IO
 
 Partial Public Class VIPMainForm
     Inherits System.Windows.Forms.Form

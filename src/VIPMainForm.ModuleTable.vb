@@ -1,9 +1,5 @@
 Imports System.Drawing.Drawing2D
-Imports System.Runtime
-Imports System.Data.OleDb
 Imports System.Math
-Imports System.IO
-Imports System.Management
 
 Partial Public Class VIPMainForm
     Inherits System.Windows.Forms.Form

@@ -2,8 +2,6 @@
 Option Strict Off
 Imports System.Math
 Imports System.IO
-Imports System.Runtime.InteropServices
-Imports System.Runtime.InteropServices.Marshal
 #End Region
 
 Partial Public Class VIPMainForm

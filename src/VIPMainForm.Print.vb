@@ -1,6 +1,5 @@
 Imports System.IO
 Imports System.Drawing
-Imports System.Drawing.Imaging
 Imports System.Drawing.Printing
 
 Partial Public Class VIPMainForm

@@ -1,8 +1,6 @@
 Imports System
 Imports System.Drawing
-Imports System.Drawing.Drawing2D
 Imports System.Drawing.Printing
-Imports System.Management
 Imports System.Math
 Imports System.Windows.Forms
 

@@ -3,9 +3,7 @@ Option Explicit On
 Imports VB = Microsoft.VisualBasic
 Imports System.Math
 Imports System.Drawing.Printing
-Imports System.Object
 Imports System.Windows.Forms
-Imports System.ComponentModel
 Partial Public Class VIPMainForm
     Inherits System.Windows.Forms.Form
 
