@@ -234,7 +234,7 @@ Partial Public Class VIPMainForm
 
     End Sub
 
-    Private Sub buttonModPad_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles buttonModPad.Click, MenuItemPad.Click
+    Private Sub buttonModPad_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles buttonModPad.Click, MenuItemPad.Click
         'This procedure activates the interface for inputting module PADDING values 
         'if the output mode is not turned ON
 
@@ -541,7 +541,7 @@ Partial Public Class VIPMainForm
         End If ' (NPaddable = 0)
 
         ' This opens a new instance of the padding form rather than the default one used by
-        ' buttonModPad_Click_1. It also has no Output Mode check.
+        ' buttonModPad_Click. It also has no Output Mode check.
         frmPad.ShowDialog()
         ProjectSaved = False
 

@@ -36,7 +36,7 @@ Partial Public Class VIPMainForm
 
         If ButtonExpandDataGrid.Text = "Expand Table" Then
             TableSqueezed = True
-            SetControlPosition2()
+            SetExpandedControlPosition()
         Else
             TableSqueezed = True
             SetControlPosition()
@@ -160,7 +160,7 @@ Partial Public Class VIPMainForm
         ' The optimized layout is redrawn on grid size changes, except while values are being set
         ' by code.
         If ReturnFromDataChange = True Then Exit Sub
-        DrawOptimalLayoutFrame9(DrawOptimalDisplay)
+        DrawOptimalLayout(DrawOptimalDisplay)
         OptimalDisplayTextValues()
     End Sub
 
@@ -405,26 +405,25 @@ Partial Public Class VIPMainForm
     End Sub
 
     Private Sub mnuIdentify_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuIdentify.Click
-        Dim ComputerName As String
+        Dim CPUId As String
         Dim MAC As String
         Dim HardDriveSerial As String
-        ' The file is named after the CPU id, not the machine name.
-        ComputerName = GetCPUId()
+        CPUId = GetCPUId()
         HardDriveSerial = GetHDSerial()
         MAC = GetMAC()
 
         If FolderBrowserDialog1.ShowDialog() = Windows.Forms.DialogResult.Cancel Then Exit Sub
         ' An existing file of the same name is overwritten. The file holds three lines: CPU id,
         ' disk serial and MAC address.
-        Dim filestream As System.IO.FileStream = System.IO.File.Create(FolderBrowserDialog1.SelectedPath & "\" & ComputerName & ".TXT")
+        Dim filestream As System.IO.FileStream = System.IO.File.Create(FolderBrowserDialog1.SelectedPath & "\" & CPUId & ".TXT")
         Dim streamwriter As System.IO.StreamWriter = New System.IO.StreamWriter(filestream)
-        streamwriter.WriteLine(ComputerName)
+        streamwriter.WriteLine(CPUId)
         streamwriter.WriteLine(HardDriveSerial)
         streamwriter.WriteLine(MAC)
         ' The writer is closed before the stream so its buffered text is flushed to the file.
         streamwriter.Close()
         filestream.Close()
-        MsgBox("Your PC Identification file has been created by the name " & ComputerName & ".TXT in Folder " & FolderBrowserDialog1.SelectedPath)
+        MsgBox("Your PC Identification file has been created by the name " & CPUId & ".TXT in Folder " & FolderBrowserDialog1.SelectedPath)
     End Sub
 
     Private Sub Label5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label5.Click
@@ -482,7 +481,7 @@ Partial Public Class VIPMainForm
         groupOptimizationDetails.Visible = True
         groupOptimizationLayout.Visible = True
         groupModuleGraphicDisplay.Visible = False
-        DrawOptimalLayoutFrame9(DrawOptimalDisplay)
+        DrawOptimalLayout(DrawOptimalDisplay)
         OptimalDisplayTextValues()
     End Sub
 

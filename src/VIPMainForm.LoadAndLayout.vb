@@ -407,7 +407,7 @@ Partial Public Class VIPMainForm
     ''' This is the expanded table layout. The editor grows from 195 to 330 high and the banner and
     ''' ad are hidden to make room.
     ''' </summary>
-    Private Sub SetControlPosition2()
+    Private Sub SetExpandedControlPosition()
         If TableSqueezed = False Then
             Dim point As System.Drawing.Point
             point.X = 0

@@ -10,7 +10,7 @@ Partial Public Class VIPMainForm
 
 #Region "OptimalDrawFrame"
 
-    Private Sub DrawOptimalLayoutFrame9(ByVal PictureBoxInstance As WelsalioDrawLine)
+    Private Sub DrawOptimalLayout(ByVal PictureBoxInstance As WelsalioDrawLine)
 
         Dim SelectedBlockID As Integer
         Dim TRound As Boolean = True

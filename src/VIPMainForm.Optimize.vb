@@ -325,7 +325,7 @@ Partial Public Class VIPMainForm
                 groupOptimizationDetails.Visible = True
                 groupOptimizationLayout.Visible = True
                 groupModuleGraphicDisplay.Visible = False
-                Call DrawOptimalLayoutFrame9(DrawOptimalDisplay)  ''''.......Draw a Model after an optimization
+                Call DrawOptimalLayout(DrawOptimalDisplay)  ''''.......Draw a Model after an optimization
                 OptimalDisplayTextValues() ' ............................Present design optimization inputs and results
                 If NVBoundary > 0 Then ' ................................................Boundary violation message box
                     WarningMsg = "The number of movable modules violating the boundary constraint is: " & Str(NVBoundary) & vbLf & vbLf
