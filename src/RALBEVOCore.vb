@@ -251,11 +251,9 @@ Module RALBEVOCore
     ''' </summary>
     Public Sub SetFileName(ByVal EXT As String, ByVal fname1 As String, ByRef fname2 As String)
 
-        Dim LenString As String = CStr(Len(fname1))
-        Dim Pos As String = CStr(InStrRev(fname1, ".", -1, CompareMethod.Text))
-        Dim Pos1 As String = CStr(Pos - 1)
-        If CDbl(Pos) > 0 Then
-            fname2 = Microsoft.VisualBasic.Left(fname1, CInt(Pos1)) & EXT
+        Dim Pos As Integer = InStrRev(fname1, ".", -1, CompareMethod.Text)
+        If Pos > 0 Then
+            fname2 = Microsoft.VisualBasic.Left(fname1, Pos - 1) & EXT
         Else
             fname2 = fname1 & EXT
         End If
@@ -268,11 +266,10 @@ Module RALBEVOCore
     ''' </summary>
     Public Function CurrentDrive() As String
 
-        Dim I As String
-        I = CurDir()
-        Dim Pos As Integer = InStr(1, I, "\", CompareMethod.Text) - 1
-        I = Left(I, Math.Max(Pos, 0))
-        Return I
+        Dim Folder As String
+        Folder = CurDir()
+        Dim Pos As Integer = InStr(1, Folder, "\", CompareMethod.Text) - 1
+        Return Left(Folder, Math.Max(Pos, 0))
 
     End Function
 
@@ -310,7 +307,7 @@ Module RALBEVOCore
     ''' Returns the first module whose overlap with IModule is positive on both axes, or 0 if there
     ''' is none. Modules that only touch are not counted.
     ''' </summary>
-    Public Function OvelappingModuleID(ByVal IModule As Integer) As Integer
+    Public Function OverlappingModuleID(ByVal IModule As Integer) As Integer
 
         Dim XOVRLP, YOVRLP As Single
         Dim I As Integer
@@ -326,7 +323,7 @@ Module RALBEVOCore
                 End If
             End If
         Next
-        OvelappingModuleID = Temp1
+        OverlappingModuleID = Temp1
 
     End Function
 
@@ -422,19 +419,13 @@ Module RALBEVOCore
     ''' </summary>
     Public Function SNAP(ByVal X As Single) As Single
 
-        Dim XL As Long = CLng(X / CSng(SnapIncrement))
-        Dim XS As Single = XL * SnapIncrement
-        Return XS
+        Return CLng(X / SnapIncrement) * SnapIncrement
 
     End Function
 
     Public Function SNAPN(ByVal X As Single, ByVal Inc As Single) As Single
 
-        Dim XL As Double = CDbl(X)
-        Dim Incr As Double = CDbl(Inc)
-        XL = Math.Round(XL / Incr)
-        Dim XS As Single = CSng(XL * Incr)
-        Return XS
+        Return CSng(Math.Round(CDbl(X) / Inc) * Inc)
 
     End Function
 
@@ -610,13 +601,13 @@ Module RALBEVOCore
         PlotFileHeader = ""
         Dim FileName As String = ""
 
-        Call SetFileName(".PLT", CStr(FileInVIP), FileName)
+        Call SetFileName(".PLT", FileInVIP, FileName)
         If Dir(FileName, FileAttribute.Directory) = "" Then PlotFileOK = False : Exit Sub
 
         ' Closes channel 3 first so a handle left open by an earlier call does not block the
         ' reopen.
         FileClose(3)
-        FileOpen(3, CStr(FileName), OpenMode.Input)
+        FileOpen(3, FileName, OpenMode.Input)
         Input(3, PlotFileHeader)
         ' Any header other than PLOT, including the INVALID marker written by PlotFileINVALID,
         ' rejects the file before any layout value is changed.
@@ -704,8 +695,8 @@ PlotFileINVALID: Call PlotFileINVALID()
 
         If FileInVIP <> Nothing Then
             FileClose(3)
-            Call SetFileName(".PLT", CStr(FileInVIP), FileName)
-            FileOpen(3, CStr(FileName), OpenMode.Output, OpenAccess.Write, OpenShare.Shared)
+            Call SetFileName(".PLT", FileInVIP, FileName)
+            FileOpen(3, FileName, OpenMode.Output, OpenAccess.Write, OpenShare.Shared)
             Print(3, "INVALID")
             FileClose(3)
         End If
@@ -743,11 +734,11 @@ PlotFileINVALID: Call PlotFileINVALID()
         On Error GoTo VIPKFError
         Dim FTest As String = ""
 
-        Kill(CStr(FN))
-        Call SetFileName(".ROB", CStr(FileInVIP), FTest)
-        If LoopSeedFlag = 0 Then Kill(CStr(FTest))
-        Call SetFileName(".ERR", CStr(FileInVIP), FTest)
-        Kill(CStr(FTest))
+        Kill(FN)
+        Call SetFileName(".ROB", FileInVIP, FTest)
+        If LoopSeedFlag = 0 Then Kill(FTest)
+        Call SetFileName(".ERR", FileInVIP, FTest)
+        Kill(FTest)
 
 VIPKFError:
         Exit Sub
@@ -859,13 +850,13 @@ VIPKFError:
         Dim II, JJ As Short
 
         ' File.Delete raises no error when the file does not exist, so a first run works.
-        IO.File.Delete(CStr(FileName1))
-        FileOpen(1, CStr(FileName1), OpenMode.Output, OpenAccess.Write)
+        IO.File.Delete(FileName1)
+        FileOpen(1, FileName1, OpenMode.Output, OpenAccess.Write)
         If Title = "" Then Title = "No title has been specified for this problem."
         If Title = "786786786 786786786" Then
             Title = "BRIRARIA custom title"
         End If
-        PrintLine(1, CStr(Title))
+        PrintLine(1, Title)
         PrintLine(1, Nblocks)
         PrintLine(1, RalbeVoIOBJ)
         PrintLine(1, RalbeVoOrder)
@@ -992,8 +983,8 @@ VIPKFError:
 
         On Error GoTo PltmpErr
         FileClose(1)
-        FileOpen(1, CStr(VIPTempFolder & "RALBEVOtmp.tmp"), OpenMode.Output)
-        PrintLine(1, CStr(FN))
+        FileOpen(1, VIPTempFolder & "RALBEVOtmp.tmp", OpenMode.Output)
+        PrintLine(1, FN)
         PrintLine(1, Nblocks * 2 + 786)
         PrintLine(1, 12746 - Nblocks * 3 + 786)
         PrintLine(1, Nblocks * 3 + 786)
@@ -1022,16 +1013,15 @@ PltmpErr:
         Dim xx As IO.FileStream = New IO.FileStream(FN, IO.FileMode.Create)
         Dim w As New IO.BinaryWriter(xx)
         Dim II, JJ As Integer
-        Dim FNS As String = ""
         Dim PL0120517 As Integer
         Title = VIPMainForm.TextTitle.Text
         If VIPMainForm.OptionNorm0.Checked Then RalbeVoIOBJ = 1
         If VIPMainForm.OptionNorm1.Checked Then RalbeVoIOBJ = 2
         If VIPMainForm.OptionNorm2.Checked Then RalbeVoIOBJ = 3
-        RalbeVoOrder = CInt(Val(CStr(VIPMainForm.ComboBoxSeed.Text)))
+        RalbeVoOrder = CInt(Val(VIPMainForm.ComboBoxSeed.Text))
         If LoopSeedFlag = 1 Then RalbeVoOrder = -1
         If VIPMainForm.OptionCost0.Checked Then RalbeVoWeight = 0.0
-        If VIPMainForm.OptionCost1.Checked Then RalbeVoWeight = Val(CStr(VIPMainForm.TextWeight.Text))
+        If VIPMainForm.OptionCost1.Checked Then RalbeVoWeight = Val(VIPMainForm.TextWeight.Text)
         ' Unlike the solver input, padding does not change the function code stored here.
         If (RalbeVoWeight < 0.000001 And ConSym = True) Then RalbeVoFunction = 1
         If (RalbeVoWeight < 0.000001 And ConSym = False) Then RalbeVoFunction = 2
@@ -1147,10 +1137,10 @@ PL0ERR: MsgBox("Unable to save all data. Unknown I/O error. File may be read-onl
         If VIPMainForm.OptionNorm0.Checked Then RalbeVoIOBJ = 1
         If VIPMainForm.OptionNorm1.Checked Then RalbeVoIOBJ = 2
         If VIPMainForm.OptionNorm2.Checked Then RalbeVoIOBJ = 3
-        RalbeVoOrder = CInt(Val(CStr(VIPMainForm.ComboBoxSeed.Text)))
+        RalbeVoOrder = CInt(Val(VIPMainForm.ComboBoxSeed.Text))
         If LoopSeedFlag = 1 Then RalbeVoOrder = -1
         If VIPMainForm.OptionCost0.Checked Then RalbeVoWeight = 0.0
-        If VIPMainForm.OptionCost1.Checked Then RalbeVoWeight = Val(CStr(VIPMainForm.TextWeight.Text))
+        If VIPMainForm.OptionCost1.Checked Then RalbeVoWeight = Val(VIPMainForm.TextWeight.Text)
         If (RalbeVoWeight < 0.000001 And ConSym = True) Then RalbeVoFunction = 1
         If (RalbeVoWeight < 0.000001 And ConSym = False) Then RalbeVoFunction = 2
         If RalbeVoWeight > 0.000001 And ConSym = True Then RalbeVoFunction = 3
@@ -1158,9 +1148,8 @@ PL0ERR: MsgBox("Unable to save all data. Unknown I/O error. File may be read-onl
 
         ' Closes every open file channel before channel 1 is reopened for output.
         FileClose()
-        Dim FileDel As Integer() = {1}
-        FileClose(FileDel)
-        FileOpen(1, CStr(FN), OpenMode.Output)
+        FileClose(1)
+        FileOpen(1, FN, OpenMode.Output)
 
         WriteLine(1, Title)
         If PaddingPresent Then
@@ -1230,7 +1219,7 @@ PL0ERR: MsgBox("Unable to save all data. Unknown I/O error. File may be read-onl
                 WriteLine(1, ColumnsXY(II, 1), ColumnsXY(II, 2))
             Next
             If BoundaryClosedStatus Then
-                WriteLine(1, CInt(NBoundaryBlocks))
+                WriteLine(1, NBoundaryBlocks)
                 For II = 1 To NBoundaryBlocks
                     WriteLine(1, BoundaryBlocksDat(II, 1), BoundaryBlocksDat(II, 2), BoundaryBlocksDat(II, 3), BoundaryBlocksDat(II, 4))
                 Next

@@ -160,12 +160,9 @@ Public Class VIPExport
     ''' </summary>
     Public Sub SetFileName(ByVal EXT As String, _
              ByVal fname1 As String, ByRef fname2 As String)
-        Dim NL, NP, LL As String
+        Dim NP As Integer
 
-        NL = Len(fname1)
         NP = InStr(1, fname1, ".", CompareMethod.Text)
-
-        LL = NP - 1
 
         If NP <= 0 Then
             fname2 = fname1 & EXT
@@ -193,15 +190,15 @@ Public Class VIPExport
             Next J
         Next I
         FileClose(1)
-        Dim YourString As String
-        YourString = "All " & Str(Nblocks) & " rows of ""Flow"" matrix have been exported in CSV format." & vbLf & _
+        Dim Message As String
+        Message = "All " & Str(Nblocks) & " rows of ""Flow"" matrix have been exported in CSV format." & vbLf & _
             "File name: " & FileSCR
-        MsgBox(YourString)
+        MsgBox(Message)
         Exit Sub
     End Sub
 
     Private Sub ButtonUnitCostMatrix_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonUnitCostMatrix.Click
-        Dim YourString As String
+        Dim Message As String
         Call RALBEVOCore.SetFileName("-UnitCostMatrix.CSV", FileInVIP, FileSCR)
 
         FileClose(1)
@@ -218,15 +215,15 @@ Public Class VIPExport
         Next I
         FileClose(1)
 
-        YourString = "All " & Str(Nblocks) & " rows of ""Unit Cost"" matrix have been exported in CSV format." & vbLf & _
+        Message = "All " & Str(Nblocks) & " rows of ""Unit Cost"" matrix have been exported in CSV format." & vbLf & _
             "File name: " & FileSCR
-        MsgBox(YourString)
+        MsgBox(Message)
         Exit Sub
 
     End Sub
 
     Private Sub ButtonCostMatrix_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonCostMatrix.Click
-        Dim YourString As String
+        Dim Message As String
 
         Call RALBEVOCore.SetFileName("-CostMatrix.CSV", FileInVIP, FileSCR)
 
@@ -243,9 +240,9 @@ Public Class VIPExport
         Next I
 
         FileClose(1)
-        YourString = "All " & Str(Nblocks) & " rows of ""Cost"" matrix have been exported in CSV format." & vbLf & _
+        Message = "All " & Str(Nblocks) & " rows of ""Cost"" matrix have been exported in CSV format." & vbLf & _
                    "File name: " & FileSCR
-        MsgBox(YourString)
+        MsgBox(Message)
         Exit Sub
     End Sub
 
@@ -332,10 +329,10 @@ Public Class VIPExport
 
         FileClose(1)
 
-        Dim YourString As String
-        YourString = "AutoCAD Script file has been generated." & vbLf & _
+        Dim Message As String
+        Message = "AutoCAD Script file has been generated." & vbLf & _
             "File name: " & FileSCR
-        MsgBox(YourString)
+        MsgBox(Message)
 
         Return
     End Sub

@@ -118,7 +118,7 @@ Public Class VIPOptimalOutput
         ListOptimal.Items(0).SubItems(2).BackColor = Color.AliceBlue
         ListOptimal.Items(1).SubItems(1).BackColor = Color.AliceBlue
         ListOptimal.Items(1).SubItems(2).BackColor = Color.AliceBlue
-        DisplayOptimizatiomParameters()
+        DisplayOptimizationParameters()
 
         buttonRestore.Visible = False
         If ToolStripComboBox1.Items.Count = 0 Then
@@ -157,14 +157,13 @@ Public Class VIPOptimalOutput
         Me.Dispose()
     End Sub
     Private Sub VIPOptimalOutput_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
-        ' Key values 37 to 40 are Left, Up, Right and Down. With KeyPreview on, the form sees them
-        ' before the focused control does.
-        If e.KeyValue = 37 Then MoveLeft()
-        If e.KeyValue = 38 Then MoveUp()
-        If e.KeyValue = 39 Then MoveRight()
-        If e.KeyValue = 40 Then MoveDown()
+        ' With KeyPreview on, the form sees the arrow keys before the focused control does.
+        If e.KeyValue = Keys.Left Then MoveLeft()
+        If e.KeyValue = Keys.Up Then MoveUp()
+        If e.KeyValue = Keys.Right Then MoveRight()
+        If e.KeyValue = Keys.Down Then MoveDown()
     End Sub
-    Private Sub DisplayOptimizatiomParameters()
+    Private Sub DisplayOptimizationParameters()
         Dim StringOther As String = "."
         ' A function number of 0 is treated as F1 and written back to RalbeVoFunction.
         If RalbeVoFunction = 0 Then RalbeVoFunction = 1
@@ -715,7 +714,7 @@ Public Class VIPOptimalOutput
         ' The layout data is recomputed only for a drop that overlaps nothing. Otherwise the
         ' module goes back to its saved centroid, and the "Modified" figures keep the last
         ' non-overlapping layout.
-        OverlapID = OvelappingModuleID(IBUSOptDisplay)
+        OverlapID = OverlappingModuleID(IBUSOptDisplay)
         If OverlapID = 0 Then
             ReDisplayOptimalLayoutData()
             ReScaleRequired = False
@@ -816,7 +815,7 @@ Public Class VIPOptimalOutput
         ' Val gives 0 for text that does not start with a number. The module is moved first and
         ' moved back if the move causes an overlap.
         XYcen(IBUSOptDisplay, 1) = XYcen(IBUSOptDisplay, 1) - Val(ToolStripTextMove.Text)
-        If OvelappingModuleID(IBUSOptDisplay) = 0 Then
+        If OverlappingModuleID(IBUSOptDisplay) = 0 Then
             ReDisplayOptimalLayoutData()
 
         Else
@@ -841,7 +840,7 @@ Public Class VIPOptimalOutput
         Dim YP As Single
         YP = XYcen(IBUSOptDisplay, 2)
         XYcen(IBUSOptDisplay, 2) = XYcen(IBUSOptDisplay, 2) + Val(ToolStripTextMove.Text)
-        If OvelappingModuleID(IBUSOptDisplay) = 0 Then
+        If OverlappingModuleID(IBUSOptDisplay) = 0 Then
             ReDisplayOptimalLayoutData()
         Else
             MsgBox("This move is not feasible. It will cause overlap of modules.")
@@ -865,7 +864,7 @@ Public Class VIPOptimalOutput
         Dim XP As Single
         XP = XYcen(IBUSOptDisplay, 1)
         XYcen(IBUSOptDisplay, 1) = XYcen(IBUSOptDisplay, 1) + Val(ToolStripTextMove.Text)
-        If OvelappingModuleID(IBUSOptDisplay) = 0 Then
+        If OverlappingModuleID(IBUSOptDisplay) = 0 Then
             ReDisplayOptimalLayoutData()
         Else
             MsgBox("This move is not feasible. It will cause overlap of modules.")
@@ -889,7 +888,7 @@ Public Class VIPOptimalOutput
         Dim YP As Single
         YP = XYcen(IBUSOptDisplay, 2)
         XYcen(IBUSOptDisplay, 2) = XYcen(IBUSOptDisplay, 2) - Val(ToolStripTextMove.Text)
-        If OvelappingModuleID(IBUSOptDisplay) = 0 Then
+        If OverlappingModuleID(IBUSOptDisplay) = 0 Then
             ReDisplayOptimalLayoutData()
         Else
             MsgBox("This move is not feasible. It will cause overlap of modules.")
@@ -1050,7 +1049,7 @@ Public Class VIPOptimalOutput
         For I = 1 To Nblocks
             I1 = I
             If BlocksDat(I1, 17) > 0 Then Continue For
-            I2 = OvelappingModuleID(I1)
+            I2 = OverlappingModuleID(I1)
             If I2 > 0 Then Exit Sub
         Next I
         ' Reset both values, because the loop leaves I1 at Nblocks.

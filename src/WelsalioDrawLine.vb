@@ -150,22 +150,11 @@ Public Class WelsalioDrawLine
     Public Sub RectangleN(ByVal x1 As Single, ByVal y1 As Single, ByVal dimX As Single, ByVal dimY As Single)
         ' This subroutine calls the Rectangle subroutine
         ' using x1, y1, dimX, and dimY
-        Dim drawPen = New Pen(penColor, lineWidth)
-        drawPen.DashStyle = Style
-        Dim x3 As Single = x1
-        Dim x4 As Single
-        Dim y3 As Single = y1
-        Dim y4 As Single
-
-        x4 = x3 + dimX
-        y4 = y3 + dimY
-        Rectangle(x3, y3, x4, y4)
+        Rectangle(x1, y1, x1 + dimX, y1 + dimY)
 
     End Sub
 
     Public Sub RectangleF(ByVal x1 As Single, ByVal y1 As Single, ByVal x2 As Single, ByVal y2 As Single)
-        Dim drawPen = New Pen(penColor, lineWidth)
-
         pX1 = PixelsX(x1)
         pX2 = PixelsX(x2)
         pY1 = PixelsY(y1)
@@ -196,15 +185,7 @@ Public Class WelsalioDrawLine
     Public Sub RectangleFN(ByVal x1 As Single, ByVal y1 As Single, ByVal dimX As Single, ByVal dimY As Single)
         ' This subroutine calls the RectangleF subroutine
         ' using x1, y1, dimX, and dimY
-        Dim drawPen = New Pen(penColor, lineWidth)
-        Dim x3 As Single = x1
-        Dim x4 As Single
-        Dim y3 As Single = y1
-        Dim y4 As Single
-
-        x4 = x3 + dimX
-        y4 = y3 + dimY
-        RectangleF(x3, y3, x4, y4)
+        RectangleF(x1, y1, x1 + dimX, y1 + dimY)
 
     End Sub
     Public Sub TriangleP(ByVal x As Single, ByVal y As Single, ByVal height As Single, ByVal color As Color)
@@ -330,8 +311,7 @@ Public Class WelsalioDrawLine
         ' OverflowException.
         Ratio = X / SnapIncrement
         acc1 = Ratio
-        Dim sinc As Single = SnapIncrement
-        acc2 = sinc
+        acc2 = SnapIncrement
         SNAP = acc1 * acc2
 
     End Function
@@ -345,9 +325,6 @@ Public Class WelsalioDrawLine
     End Function
 
     Function TextWidth(str As String) As Single
-        Dim Wd As SizeF
-        Wd = graFix.MeasureString(str, StringFont)
-        Dim width As Single = Wd.Width
-        Return width
+        Return graFix.MeasureString(str, StringFont).Width
     End Function
 End Class
