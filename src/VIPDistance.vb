@@ -10,7 +10,7 @@ Public Class VIPDistance
         Dispose()
     End Sub
 
-    Private Sub VIPConstraints_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub VIPDistance_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Canceled = True
         ' The shared counter RALBEVOCore.I is reused as the loop variable here and below, so its
@@ -155,10 +155,10 @@ Public Class VIPDistance
     End Sub
 
     Private Sub textUB_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles textUB.TextChanged
-        Dim UApper As Single = Val(Me.textUB.Text)
+        Dim UpperBound As Single = Val(Me.textUB.Text)
         ' Resetting the text raises this event again; 10000 then passes, so there is only one
         ' extra call.
-        If Not RALBEVOCore.ValidateNumeric(Me.textUB.Text) Or UApper <= 0 Then
+        If Not RALBEVOCore.ValidateNumeric(Me.textUB.Text) Or UpperBound <= 0 Then
             Me.textUB.Text = Str(10000)
             Exit Sub
         Else

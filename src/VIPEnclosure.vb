@@ -1,7 +1,6 @@
 Option Explicit On
 
 Imports VIPMILAVEL.RALBEVOCore
-Imports System
 
 Public Class VIPEnclosure
     Public picturePositionX As Integer = 460
@@ -10,7 +9,7 @@ Public Class VIPEnclosure
     Private Canceled As Boolean = True  ' User did not make a selection sets  Canceled to True
 
 
-    Private Sub VIPConstraints_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub VIPEnclosure_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Me.Canceled = True
 
@@ -34,7 +33,7 @@ Public Class VIPEnclosure
 
     End Sub
 
-    Private Sub VIPConstraints_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
+    Private Sub VIPEnclosure_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
 
         Me.Dispose()
 

@@ -1,7 +1,3 @@
-Imports System.IO
-Imports System.Data
-Imports System.Data.OleDb
-Imports System.Management
 
 ''' <summary>
 ''' Dialog that edits one of the shared flow, unit-cost or cost matrices through a grid. Grid rows
@@ -153,7 +149,7 @@ Public Class VIPMatrix
         Dispose()
     End Sub
 
-    Private Sub Option3_Click1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Option3.Click
+    Private Sub Option3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Option3.Click
         ConType = 1
         ConLoad()
         Label2.Text = "Flow Matrix"
@@ -162,7 +158,7 @@ Public Class VIPMatrix
         MatrixType = "Flow"
     End Sub
 
-    Private Sub Option4_Click1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Option4.Click
+    Private Sub Option4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Option4.Click
         ConType = 2
         ConLoad()
         Label2.Text = "Unit Cost Matrix"
@@ -171,7 +167,7 @@ Public Class VIPMatrix
         MatrixType = "Unit Cost"
     End Sub
 
-    Private Sub Option5_Click1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Option5.Click
+    Private Sub Option5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Option5.Click
         ConType = 3
         ConLoad()
         Label2.Text = "Cost Matrix"
@@ -200,7 +196,7 @@ Public Class VIPMatrix
         Frame8.Text = "Import Element by Element"
         Picture00.Image = Picture07.Image
     End Sub
-    Private Sub Check1_Click1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Check1.Click
+    Private Sub Check1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Check1.Click
         ' IToolT is 0 while Check1 is checked (set in Load, where Click does not fire) and flips
         ' on each user click. The increment box is enabled only while auto increment is on.
         IToolT = 1 - IToolT
@@ -214,7 +210,7 @@ Public Class VIPMatrix
         If ValidateNumeric(ConnIncr.Text) = False Then ConnIncr.Text = "0"
     End Sub
 
-    Private Sub Frame4_MouseMove1(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Frame4.MouseMove
+    Private Sub Frame4_MouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Frame4.MouseMove
         If Option3.Checked = True Then
             Frame8.Text = "Flow Matrix"
             Picture00.Image = Picture03.Image

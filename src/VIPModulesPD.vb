@@ -276,7 +276,7 @@ Public Class VIPModulesPD
         DisplayCombo.Text = M + 1
     End Sub
 
-    Private Sub P_MouseDown1(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles P.MouseDown
+    Private Sub P_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles P.MouseDown
 
         NoDraw = True
         PMouseDown = True
@@ -337,7 +337,7 @@ Public Class VIPModulesPD
     End Sub
 
 
-    Private Sub P_MouseUp1(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles P.MouseUp
+    Private Sub P_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles P.MouseUp
         Dim Tip As New ToolTip(), xSnapped As Single, ySnapped As Single
         PMouseDown = False : PDIconNotDragged = True
         Dim Xmouse As Single, Ymouse As Single
