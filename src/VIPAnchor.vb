@@ -442,14 +442,14 @@ Public Class VIPAnchor
 
     Private Sub DrawZoomAllView()
         VIPBoundary.CalculateBoundaryMinMax()
-        CalculateBMinMAx()
+        IncludeAnchoredModulesInBoundaryMinMax()
         DrawAnchoredLayout()
     End Sub
     ''' <summary>
     ''' Widens the boundary extent, already set by VIPBoundary, to include every anchored block,
     ''' including ones still marked "not placed".
     ''' </summary>
-    Private Sub CalculateBMinMAx()
+    Private Sub IncludeAnchoredModulesInBoundaryMinMax()
 
         Dim K As Integer
         Dim I As Integer
@@ -570,15 +570,15 @@ Public Class VIPAnchor
 
         Dim I1, I2 As Integer
         ' Only the first overlapping pair found is reported. Answering Yes accepts every overlap.
-        GetOverlapingModules(I1, I2)
+        GetOverlappingModules(I1, I2)
         If I1 > 0 And I2 > 0 Then
 
             Dim Msg, Title, Response As String
             Title = "Overlapped Modules"   ' Define title.
             ' Display message.
 
-            Msg = "Modules " & I1 & " and " & I2 & " overlap." & Chr(10) & "VIP-RALBEVO 10 allows overlapping anchored modules for creating any desired shape for Forbidden areas." & Chr(10) & _
-                  Chr(10) & " If you don't want overlaps, click 'No' and then rempove overlaps." & Chr(10) & " If you want overlaps, click 'Yes'."   ' Define message.
+            Msg = "Modules " & I1 & " and " & I2 & " overlap." & vbLf & "VIP-RALBEVO 10 allows overlapping anchored modules for creating any desired shape for Forbidden areas." & vbLf & _
+                  vbLf & " If you don't want overlaps, click 'No' and then rempove overlaps." & vbLf & " If you want overlaps, click 'Yes'."   ' Define message.
 
             Response = MsgBox(Msg, MsgBoxStyle.YesNo, Title) ' Display message.
             PMouseDown = False
@@ -631,7 +631,7 @@ Public Class VIPAnchor
     ''' Returns the first pair of placed modules whose overlap has positive extent in both x and y,
     ''' so touching edges do not count. I1 is the higher-numbered module.
     ''' </summary>
-    Private Sub GetOverlapingModules(ByRef I1 As Integer, ByRef I2 As Integer)
+    Private Sub GetOverlappingModules(ByRef I1 As Integer, ByRef I2 As Integer)
         Dim Xo, Yo As Single
         Dim x1L, x1U, y1L, y1U As Single
         Dim x2L, x2U, y2L, y2U As Single

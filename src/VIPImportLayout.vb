@@ -7,7 +7,7 @@ Public Class VIPImportLayout
 
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles buttonImport.Click
+    Private Sub buttonImport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles buttonImport.Click
         'import a block layout into the existing dataset by reading a text file.
         'initially block coordinates, with options for dimensions, 
         'some or all of the former included as input data; Perhaps later on,
@@ -18,7 +18,7 @@ Public Class VIPImportLayout
 
         Dim thisName As String
         Dim IBLKRN(4) As Single, BLKCRN(4) As Single, BLKAREA As Single
-        Dim Blocks_THIS As Integer, Blocks_THISa, Blocks_THISb As Single
+        Dim ModuleID As Integer, X, Y As Single
 
 
         ' The numbers 1 to 6 picked here are the Case labels below, so a new radio button needs
@@ -49,16 +49,16 @@ Public Class VIPImportLayout
                 ' ignored. An empty file skips every Case and falls through to the L90 message.
                 While Not EOF(1)
                     For I = 1 To Nblocks
-                        Input(1, Blocks_THIS)
-                        Input(1, Blocks_THISa)
-                        Input(1, Blocks_THISb)
+                        Input(1, ModuleID)
+                        Input(1, X)
+                        Input(1, Y)
                         ' A module with a nonzero column 17 still uses up its record, but its
                         ' position is left unchanged.
-                        If BlocksDat(Blocks_THIS, 17) = 0 Then
+                        If BlocksDat(ModuleID, 17) = 0 Then
                             ' The lower-left corner plus half the stored size gives the centre,
                             ' e.g. X1=10 and size 4 gives Xc=12.
-                            XYcen(Blocks_THIS, 1) = Blocks_THISa + BlocksDat(Blocks_THIS, 3) / 2
-                            XYcen(Blocks_THIS, 2) = Blocks_THISb + BlocksDat(Blocks_THIS, 4) / 2
+                            XYcen(ModuleID, 1) = X + BlocksDat(ModuleID, 3) / 2
+                            XYcen(ModuleID, 2) = Y + BlocksDat(ModuleID, 4) / 2
                         End If
                     Next I
                     FileClose(1)
@@ -73,12 +73,12 @@ Public Class VIPImportLayout
             Case 2 'Centroids
                 While Not EOF(1)
                     For I = 1 To Nblocks
-                        Input(1, Blocks_THIS)
-                        Input(1, Blocks_THISa)
-                        Input(1, Blocks_THISb)
-                        If BlocksDat(Blocks_THIS, 17) = 0 Then
-                            XYcen(Blocks_THIS, 1) = Blocks_THISa
-                            XYcen(Blocks_THIS, 2) = Blocks_THISb
+                        Input(1, ModuleID)
+                        Input(1, X)
+                        Input(1, Y)
+                        If BlocksDat(ModuleID, 17) = 0 Then
+                            XYcen(ModuleID, 1) = X
+                            XYcen(ModuleID, 2) = Y
                         End If
                     Next I
                     FileClose(1)
@@ -92,7 +92,7 @@ Public Class VIPImportLayout
             Case 3 'Four corners (coords)
                 While Not EOF(1)
                     For I = 1 To Nblocks
-                        Input(1, Blocks_THIS)
+                        Input(1, ModuleID)
                         Input(1, IBLKRN(1))
                         Input(1, BLKCRN(1))
                         Input(1, IBLKRN(2))
@@ -103,28 +103,28 @@ Public Class VIPImportLayout
                         Input(1, BLKCRN(4))
 
                         'input corner coords
-                        If BlocksDat(Blocks_THIS, 17) = 0 Then
+                        If BlocksDat(ModuleID, 17) = 0 Then
 
-                            If BlocksDat(Blocks_THIS, 16) = 1 Or BlocksDat(Blocks_THIS, 13) = 0 Then
+                            If BlocksDat(ModuleID, 16) = 1 Or BlocksDat(ModuleID, 13) = 0 Then
                                 BLKAREA = (IBLKRN(3) - IBLKRN(1)) * (BLKCRN(3) - BLKCRN(1))
                                 ' The tolerance is 0.1% of the stored area in column 9. With an
                                 ' area of 2000 the tolerance is 2, so 40 x 50.1 = 2004 is
                                 ' rejected. Modules already updated earlier in the file keep their
                                 ' new values.
-                                If Math.Abs(BLKAREA - BlocksDat(Blocks_THIS, 9)) > BlocksDat(Blocks_THIS, 9) / 1000 Then
-                                    MsgBox("Import aborted." & vbLf & "Input data has wrong area for module " & Str(Blocks_THIS))
+                                If Math.Abs(BLKAREA - BlocksDat(ModuleID, 9)) > BlocksDat(ModuleID, 9) / 1000 Then
+                                    MsgBox("Import aborted." & vbLf & "Input data has wrong area for module " & Str(ModuleID))
                                     FileClose(1)
                                     Exit Sub
                                 End If
-                                XYdim(Blocks_THIS, 1) = IBLKRN(3) - IBLKRN(1)
-                                XYdim(Blocks_THIS, 2) = BLKCRN(3) - BLKCRN(1)
+                                XYdim(ModuleID, 1) = IBLKRN(3) - IBLKRN(1)
+                                XYdim(ModuleID, 2) = BLKCRN(3) - BLKCRN(1)
                             End If
 
                             ' Only corners 1 and 3 (lower left and upper right) are used. Corners
                             ' 2 and 4 are read just to move past them. For example, (0,0) and
                             ' (6,4) give the centre (3,2).
-                            XYcen(Blocks_THIS, 1) = (IBLKRN(3) + IBLKRN(1)) / 2
-                            XYcen(Blocks_THIS, 2) = (BLKCRN(3) + BLKCRN(1)) / 2
+                            XYcen(ModuleID, 1) = (IBLKRN(3) + IBLKRN(1)) / 2
+                            XYcen(ModuleID, 2) = (BLKCRN(3) + BLKCRN(1)) / 2
 
 
                         End If
@@ -143,28 +143,28 @@ Public Class VIPImportLayout
             Case 4 'Lower left corner and upper right corner
                 While Not EOF(1)
                     For I = 1 To Nblocks
-                        Input(1, Blocks_THIS)
+                        Input(1, ModuleID)
                         Input(1, IBLKRN(1))
                         Input(1, BLKCRN(1))
                         Input(1, IBLKRN(3))
                         Input(1, BLKCRN(3))
 
                         'input corner coords
-                        If BlocksDat(Blocks_THIS, 17) = 0 Then
+                        If BlocksDat(ModuleID, 17) = 0 Then
 
-                            If BlocksDat(Blocks_THIS, 16) = 1 Or BlocksDat(Blocks_THIS, 13) = 0 Then
+                            If BlocksDat(ModuleID, 16) = 1 Or BlocksDat(ModuleID, 13) = 0 Then
                                 BLKAREA = (IBLKRN(3) - IBLKRN(1)) * (BLKCRN(3) - BLKCRN(1))
-                                If Math.Abs(BLKAREA - BlocksDat(Blocks_THIS, 9)) > BlocksDat(Blocks_THIS, 9) / 1000 Then
-                                    MsgBox("Import aborted." & vbLf & "Input data has wrong area for module " & Str(Blocks_THIS))
+                                If Math.Abs(BLKAREA - BlocksDat(ModuleID, 9)) > BlocksDat(ModuleID, 9) / 1000 Then
+                                    MsgBox("Import aborted." & vbLf & "Input data has wrong area for module " & Str(ModuleID))
                                     FileClose(1)
                                     Exit Sub
                                 End If
-                                XYdim(Blocks_THIS, 1) = IBLKRN(3) - IBLKRN(1)
-                                XYdim(Blocks_THIS, 2) = BLKCRN(3) - BLKCRN(1)
+                                XYdim(ModuleID, 1) = IBLKRN(3) - IBLKRN(1)
+                                XYdim(ModuleID, 2) = BLKCRN(3) - BLKCRN(1)
                             End If
 
-                            XYcen(Blocks_THIS, 1) = (IBLKRN(3) + IBLKRN(1)) / 2
-                            XYcen(Blocks_THIS, 2) = (BLKCRN(3) + BLKCRN(1)) / 2
+                            XYcen(ModuleID, 1) = (IBLKRN(3) + IBLKRN(1)) / 2
+                            XYcen(ModuleID, 2) = (BLKCRN(3) + BLKCRN(1)) / 2
 
 
                         End If
@@ -181,29 +181,29 @@ Public Class VIPImportLayout
             Case 5 'Lower left corner and dimensions
                 While Not EOF(1)
                     For I = 1 To Nblocks
-                        Input(1, Blocks_THIS)
+                        Input(1, ModuleID)
                         Input(1, IBLKRN(1))
                         Input(1, BLKCRN(1))
                         Input(1, IBLKRN(3))
                         Input(1, BLKCRN(3))
 
-                        If BlocksDat(Blocks_THIS, 17) = 0 Then
+                        If BlocksDat(ModuleID, 17) = 0 Then
 
-                            If BlocksDat(Blocks_THIS, 16) = 1 Or BlocksDat(Blocks_THIS, 13) = 0 Then
+                            If BlocksDat(ModuleID, 16) = 1 Or BlocksDat(ModuleID, 13) = 0 Then
                                 BLKAREA = IBLKRN(3) * BLKCRN(3)
-                                If Math.Abs(BLKAREA - BlocksDat(Blocks_THIS, 9)) > BlocksDat(Blocks_THIS, 9) / 1000 Then
-                                    MsgBox("Import aborted." & vbLf & "Input data has wrong area for module " & Str(Blocks_THIS))
+                                If Math.Abs(BLKAREA - BlocksDat(ModuleID, 9)) > BlocksDat(ModuleID, 9) / 1000 Then
+                                    MsgBox("Import aborted." & vbLf & "Input data has wrong area for module " & Str(ModuleID))
                                     FileClose(1)
                                     Exit Sub
                                 End If
-                                XYdim(Blocks_THIS, 1) = IBLKRN(3)
-                                XYdim(Blocks_THIS, 2) = BLKCRN(3)
+                                XYdim(ModuleID, 1) = IBLKRN(3)
+                                XYdim(ModuleID, 2) = BLKCRN(3)
                             End If
 
                             ' In this format the 4th and 5th items are length and width, so X1=10
                             ' and L=6 give Xc=13. Division binds before the addition.
-                            XYcen(Blocks_THIS, 1) = IBLKRN(1) + IBLKRN(3) / 2
-                            XYcen(Blocks_THIS, 2) = BLKCRN(1) + BLKCRN(3) / 2
+                            XYcen(ModuleID, 1) = IBLKRN(1) + IBLKRN(3) / 2
+                            XYcen(ModuleID, 2) = BLKCRN(1) + BLKCRN(3) / 2
 
 
                         End If
@@ -218,29 +218,29 @@ Public Class VIPImportLayout
             Case 6 'Centroid and dimensions
                 While Not EOF(1)
                     For I = 1 To Nblocks
-                        Input(1, Blocks_THIS)
+                        Input(1, ModuleID)
                         Input(1, IBLKRN(1))
                         Input(1, BLKCRN(1))
                         Input(1, IBLKRN(3))
                         Input(1, BLKCRN(3))
 
-                        If BlocksDat(Blocks_THIS, 17) = 0 Then
+                        If BlocksDat(ModuleID, 17) = 0 Then
 
-                            If BlocksDat(Blocks_THIS, 16) = 1 Or BlocksDat(Blocks_THIS, 13) = 0 Then
+                            If BlocksDat(ModuleID, 16) = 1 Or BlocksDat(ModuleID, 13) = 0 Then
                                 BLKAREA = IBLKRN(3) * BLKCRN(3)
-                                If Math.Abs(BLKAREA - BlocksDat(Blocks_THIS, 9)) > BlocksDat(Blocks_THIS, 9) / 1000 Then
-                                    MsgBox("Import aborted." & vbLf & "Input data has wrong area for module " & Str(Blocks_THIS))
+                                If Math.Abs(BLKAREA - BlocksDat(ModuleID, 9)) > BlocksDat(ModuleID, 9) / 1000 Then
+                                    MsgBox("Import aborted." & vbLf & "Input data has wrong area for module " & Str(ModuleID))
                                     FileClose(1)
                                     Exit Sub
                                 End If
-                                XYdim(Blocks_THIS, 1) = IBLKRN(3)
-                                XYdim(Blocks_THIS, 2) = BLKCRN(3)
+                                XYdim(ModuleID, 1) = IBLKRN(3)
+                                XYdim(ModuleID, 2) = BLKCRN(3)
                             End If
 
                             ' In this format the first two items are the centroid itself, and the
                             ' last two are the dimensions.
-                            XYcen(Blocks_THIS, 1) = IBLKRN(1)
-                            XYcen(Blocks_THIS, 2) = BLKCRN(1)
+                            XYcen(ModuleID, 1) = IBLKRN(1)
+                            XYcen(ModuleID, 2) = BLKCRN(1)
 
 
                         End If

@@ -67,7 +67,7 @@ Public Class VIPModulePadding
     Private Sub VIPModulePadding_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
     End Sub
-    Private Sub ModPad_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub VIPModulePadding_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ToolTip1.SetToolTip(textRight, "Type in padding thickness for the right side.")
 
@@ -266,32 +266,32 @@ Public Class VIPModulePadding
 
     End Sub
     Private Sub textRight_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles textRight.TextChanged
-        Dim Str1 As Single
-        Str1 = Val(textRight.Text)
+        Dim PadValue As Single
+        PadValue = Val(textRight.Text)
         ' An out-of-range or non-numeric entry becomes "0", which re-fires this handler with a
         ' valid value. The accepted range is 0 to 9999.
-        If ValidateNumeric(textRight.Text) = False Or Str1 > 9999 Or Str1 < 0 Then textRight.Text = "0"
+        If ValidateNumeric(textRight.Text) = False Or PadValue > 9999 Or PadValue < 0 Then textRight.Text = "0"
         RPad = Val(textRight.Text)
     End Sub
     Private Sub textTop_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles textTop.TextChanged
-        Dim Str1 As Single
-        Str1 = Val(textTop.Text)
-        If ValidateNumeric(textTop.Text) = False Or Str1 > 9999 Or Str1 < 0 Then textTop.Text = "0"
+        Dim PadValue As Single
+        PadValue = Val(textTop.Text)
+        If ValidateNumeric(textTop.Text) = False Or PadValue > 9999 Or PadValue < 0 Then textTop.Text = "0"
         TPad = Val(textTop.Text)
     End Sub
     Private Sub textLeft_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles textLeft.TextChanged
-        Dim Str1 As Single
-        Str1 = Val(textLeft.Text)
-        If ValidateNumeric(textLeft.Text) = False Or Str1 > 9999 Or Str1 < 0 Then textLeft.Text = "0"
+        Dim PadValue As Single
+        PadValue = Val(textLeft.Text)
+        If ValidateNumeric(textLeft.Text) = False Or PadValue > 9999 Or PadValue < 0 Then textLeft.Text = "0"
         LPad = Val(textLeft.Text)
     End Sub
     Private Sub textBottom_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles textBottom.TextChanged
-        Dim Str1 As Single
-        Str1 = Val(textBottom.Text)
-        If ValidateNumeric(textBottom.Text) = False Or Str1 > 9999 Or Str1 < 0 Then textBottom.Text = "0"
+        Dim PadValue As Single
+        PadValue = Val(textBottom.Text)
+        If ValidateNumeric(textBottom.Text) = False Or PadValue > 9999 Or PadValue < 0 Then textBottom.Text = "0"
         BPad = Val(textBottom.Text)
     End Sub
-    Private Sub buttonZoom_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles buttonZoomAll.Click
+    Private Sub buttonZoomAll_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles buttonZoomAll.Click
         Me.DrawFit()
     End Sub
     Private Sub pictureP_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles pictureP.MouseDown

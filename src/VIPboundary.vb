@@ -647,7 +647,7 @@ SkipToNextStartPoint:
                         Col2 = K
                         IX2 = IXC
                         IY2 = JY
-                        FindCol4Col3TowrdsRight(ConnectionForNewBlocks, IX1, IY1, IX2, IY2, IX3, IY3, IX4, IY4, Col1, Col2, Col3, Col4)
+                        FindCol4Col3TowardsRight(ConnectionForNewBlocks, IX1, IY1, IX2, IY2, IX3, IY3, IX4, IY4, Col1, Col2, Col3, Col4)
                         If ConnectionForNewBlocks Then GoTo CreateBlock
                         Exit For
                     End If
@@ -1065,7 +1065,7 @@ CreateBlock:
     End Sub
 
     '**************************************
-    Private Sub FindCol4Col3TowrdsRight(ByRef CreateIt As Integer, ByVal IX1 As Integer, ByVal IY1 As Integer, ByVal IX2 As Integer, ByVal IY2 As Integer, ByRef IX3 As Integer, ByRef IY3 As Integer, ByRef IX4 As Integer, ByRef IY4 As Integer, ByVal Col1 As Integer, ByVal Col2 As Integer, ByRef Col3 As Integer, ByRef Col4 As Integer)
+    Private Sub FindCol4Col3TowardsRight(ByRef CreateIt As Integer, ByVal IX1 As Integer, ByVal IY1 As Integer, ByVal IX2 As Integer, ByVal IY2 As Integer, ByRef IX3 As Integer, ByRef IY3 As Integer, ByRef IX4 As Integer, ByRef IY4 As Integer, ByVal Col1 As Integer, ByVal Col2 As Integer, ByRef Col3 As Integer, ByRef Col4 As Integer)
         '*************************************
         Dim Ix, IY As Integer
         'Find the next block to the left of the next column to the right and 2 columns down
@@ -1513,24 +1513,21 @@ CreateBlock:
     End Sub
 
     Private Sub buttonOK_Click(ByVal sender As Object, ByVal e As EventArgs) Handles buttonOK.Click
-        Dim MsgBoxResult As MsgBoxResult
-        Dim MsgBoxStyle As MsgBoxStyle
+        Dim Answer As MsgBoxResult
         Dim message As String
 
         If BoundaryClosedStatus = False Then
             message = "The boundary is not closed. It cannot be used for optimization." & vbLf & vbLf & _
             "Are you sure you want to exit?"
-            MsgBoxStyle = MsgBoxStyle.YesNo
-
-            MsgBoxResult = MsgBox(message, MsgBoxStyle)
+            Answer = MsgBox(message, MsgBoxStyle.YesNo)
 
             ' Leaving with an open outline clears the block counts, so no boundary blocks remain.
-            If MsgBoxResult = MsgBoxResult.Yes Then
+            If Answer = MsgBoxResult.Yes Then
                 NBoundaryBlocks = 0
                 NVBoundary = 0
                 Me.Close()
             End If
-            If MsgBoxResult = MsgBoxResult.No Then
+            If Answer = MsgBoxResult.No Then
                 Exit Sub
             End If
         Else
@@ -1594,7 +1591,7 @@ CreateBlock:
 
     Private Sub ButtonApplyKeyBoardInput_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ButtonApplyKeyBoardInput.Click
 
-        Call GenerateRectangluarBoundary()
+        Call GenerateRectangularBoundary()
         DrawZoomAllView()
         ' Stays disabled until one of the four text boxes changes again.
         ButtonApplyKeyBoardInput.Enabled = False
@@ -1606,7 +1603,7 @@ CreateBlock:
     ''' Val reads only a leading number with a period as the decimal separator. Sizes must exceed
     ''' SnapIncrement; with snap 10, a width of 10 is refused.
     ''' </summary>
-    Private Sub GenerateRectangluarBoundary()
+    Private Sub GenerateRectangularBoundary()
         Dim X1, Y1, dx1, dy1 As Single
         Dim dummy As Boolean
 
