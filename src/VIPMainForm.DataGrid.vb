@@ -25,7 +25,6 @@ Partial Public Class VIPMainForm
 
         Dim DataGridViewcell, Cell2 As DataGridViewCell
         Dim tmpVal, tmpVal2 As Single
-        Dim I As Integer
         ' With no modules loaded there is no row in r to read.
         If Nblocks = 0 Then
             ' No Problem file loaded
@@ -539,7 +538,6 @@ Partial Public Class VIPMainForm
     ''' the editor and keeps the cell in edit, so the old value is what gets committed next.
     ''' </summary>
     Private Sub DataGridView1_CellValidating(sender As Object, e As System.Windows.Forms.DataGridViewCellValidatingEventArgs) Handles DataGridView1.CellValidating
-        Dim NewValueInt As System.Int32
         Dim mycell As DataGridViewCell
         Dim mytextbox As Control
 

@@ -16,27 +16,16 @@ Partial Public Class VIPMainForm
         Dim TRound As Boolean = True
         Dim ISubRect As Boolean = True
         Dim TextLine, TextRow As String
-        Dim InfDia As Single
-        Dim LVL, LVR As String
-        Dim XVLV, XVRV As String
-        Dim CurVal As Single
-        Dim Di As Integer
-        Dim WDA, WDAA As Single
-        Dim WDB, WDBB As Single
-        Dim WDC, WDCC As Single
-        Dim WDD, WDDD As Single
-        Dim XW, XWC, YW, YWC As Single
-        Dim XLLC, XRNG, XCEN, YLLC, YRNG, YCEN As Single
+        Dim LVR As String
+        Dim WDAA As Single
+        Dim WDCC As Single
+        Dim XW, YW As Single
+        Dim XLLC, XRNG, YLLC As Single
         Dim CLLX, CLLY As Single
-        Dim CW, CL As Single
-        Dim XWW, YWW, XLLCC, YLLCC, XCC, YCC As Single
-        Dim XMAX, YMAX, XMIN, YMIN As Single
-        Dim XMINS, XMAXS, YMINS, YMAXS As Single
+        Dim XLLCC, YLLCC, XCC, YCC As Single
+        Dim XMINS, XMAXS, YMAXS As Single
         Dim XL, XLL, XLR, YL, YLR As Single
-        Dim ScaleX, ScaleY, XINCU, YINCU As Single
 
-        Const SpacingText = 1
-        Const TitleOffset = 10
         ' Nothing is redrawn while the mouse button is held down.
         If PmouseDown Then Exit Sub
         ' TRound is always True here, so the view extents are recomputed on every call.
@@ -237,7 +226,7 @@ Partial Public Class VIPMainForm
 
     Private Sub TableModulesLoad()
 
-        Dim iColumn As Int32, iColumns As Int32, iRows As Int32
+        Dim iColumn As Int32
 
         ' Column order is fixed because LoadDataGridRow writes cells by index 0 to 11. The loop
         ' below also expects exactly 13 columns.
@@ -379,10 +368,8 @@ Partial Public Class VIPMainForm
     End Sub
 
     Public Sub LoadDataGridRowXYCENDIM(ByVal IRow As Int32)
-        Dim j As Int16
         Dim c As DataGridViewCell
         Dim Xlow, Ylow, XHYH, YHYH As Single
-        Dim C1 As Color
         ' The flag is raised while cells are written from code and lowered once the write is done.
         ReturnFromDataChange = True
         If PlotFileOK = False Then ReturnFromDataChange = False : Exit Sub
@@ -404,10 +391,8 @@ Partial Public Class VIPMainForm
     End Sub
 
     Public Sub LoadDataGridRow(ByVal IRow As Int32)
-        Dim XLLC As Short
         Dim c As DataGridViewCell
-        Dim j, k As Int32
-        Dim C1 As Color
+        Dim j As Int32
         ReturnFromDataChange = True
 
         c = DataGridView1.Item(0, IRow) ''1
