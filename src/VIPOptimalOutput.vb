@@ -60,7 +60,7 @@ Public Class VIPOptimalOutput
         Dim LH As Point
         ' xllc and yllc here are locals that shadow the fields, while xUR and yUR are the form
         ' fields, so the fields keep the optimum's upper-right corner.
-        Dim xllc, yllc, w, h As Single
+        Dim xllc, yllc As Single
         Me.Height = 730
         Me.Width = 1024
 
@@ -333,7 +333,6 @@ Public Class VIPOptimalOutput
         ReScaleRequired = True
         Draw()
         DisplayModuleData()
-        Dim OverlapStatus As Boolean
         Dim I1, I2 As Integer
         OverlappedMovableModule(I1, I2)
         If I1 > 0 And I2 > 0 Then
@@ -371,7 +370,6 @@ Public Class VIPOptimalOutput
 
         ' Widen the view so that boundary vertices 1 to NUsersColumn fall inside it.
         If NBoundaryBlocks > 0 Then
-            Dim k As Integer
             For I = 1 To NUsersColumn
                 If ColumnsXY(I, 1) < DrawOptimalOutput.xMin Then
                     DrawOptimalOutput.xMin = ColumnsXY(I, 1)
@@ -398,7 +396,6 @@ Public Class VIPOptimalOutput
     Private Sub Draw()
         Dim Wstr As Single
         Dim Xllc, Yllc, Xur, Yur As Single
-        Dim Xmin, Ymin, Xmax, Ymax As Single, Lmin As Single
         Dim Xllp, Yllp, Xurp, Yurp As Single
         Dim K As Single
         Dim X1, Y1, X2, Y2 As Single
@@ -488,7 +485,7 @@ Public Class VIPOptimalOutput
 
     Private Sub DrawMoving()
 
-        Dim MaxArray(4) As Single, Wstr As Single
+        Dim MaxArray(4) As Single
         Dim Xllp, Yllp, Xurp, Yurp As Single
         Dim Xllc, Yllc, Xur, Yur As Single
 
@@ -525,7 +522,7 @@ Public Class VIPOptimalOutput
     End Sub
     ' This sub returns a value for ID of a module on which the mouse is positioned currently.
     Private Sub GetBUSPlacedID(ByVal XP As Single, ByVal YP As Single, ByRef ID As Integer, ByVal PercentRegionAround As Single)
-        Dim DX, XN, xpickup, XDIST, XDISTn, YN, ypickup, YDIST, YDISTn As Single
+        Dim DX, XN, YN As Single
         Dim xll, yll, xur, Yur As Single
         Dim HDX, HDY As Single
 
@@ -566,8 +563,6 @@ Public Class VIPOptimalOutput
         If Nblocks = 0 Then Exit Sub
 
         PMouseDown = True
-        Dim snapM As Boolean
-        Dim PercentRegionAroundOk As Single
         x0 = DrawOptimalOutput.XCoord(e.X)
         y0 = DrawOptimalOutput.YCoord(e.Y)
         XMouse0 = x0
@@ -659,9 +654,7 @@ Public Class VIPOptimalOutput
 
     Private Sub pictureP_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles pictureP.MouseUp
         If FormLoading Then Exit Sub
-        Dim IBUS As Integer
         Dim Xmove, YMove As Single
-        Dim xll, yll, W, H As Single
         Dim XP(4) As Single
         ' A mouse-up without a matching mouse-down on the picture is ignored.
         If Not PMouseDown Then Exit Sub
@@ -745,7 +738,6 @@ Public Class VIPOptimalOutput
         DrawOptimalOutput.yMin = DrawOptimalOutput.yMin + ay
         DrawOptimalOutput.yMax = DrawOptimalOutput.yMax + ay
         Dim PH, PW As Integer
-        Dim TextTag As Boolean
         PH = pictureP.Height
         PW = pictureP.Width
         DrawOptimalOutput.SetMinMaxForPictureBox()
@@ -759,7 +751,6 @@ Public Class VIPOptimalOutput
     Private Sub ZoomDraw(ByVal ax As Single, ByVal ay As Single, ByVal InOut As Integer)
         Dim W, H As Single
         Dim PH, PW As Integer
-        Dim TextTag As Boolean
         W = DrawOptimalOutput.xMax - DrawOptimalOutput.xMin
         H = DrawOptimalOutput.yMax - DrawOptimalOutput.yMin
 

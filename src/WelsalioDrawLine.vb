@@ -253,7 +253,7 @@ Public Class WelsalioDrawLine
     Public Sub DrawGrid()
 
         If gridSpacing < 0.001 Then Exit Sub
-        Dim MinX As Single, MinY As Single, MaxX As Single, MaxY As Single
+        Dim MaxX As Single, MaxY As Single
         Dim Deltax As Single, Deltay As Single, maxD As Single
         Dim i As Short, NoOfXGridLines As Integer, NoOfYGridLines As Integer
         Dim X As Single, Y As Single
