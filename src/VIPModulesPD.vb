@@ -164,7 +164,7 @@ Public Class VIPModulesPD
 
     Private Sub PComboUpdate()
 
-        Dim U As Single, V As Single, IBUS As Integer
+        Dim U As Single, V As Single
 
         If ReturnFromDataChange Then
             Exit Sub
@@ -201,7 +201,7 @@ Public Class VIPModulesPD
 
     Private Sub DComboUpdate()
 
-        Dim U As Single, V As Single, IBUS As Integer
+        Dim U As Single, V As Single
         If FormLoading Then Exit Sub
 
         If ReturnFromDataChange Then
