@@ -70,7 +70,7 @@ Partial Public Class VIPMainForm
             Draw.penColor = System.Drawing.Color.Black
             Draw.lineWidth = 3
             Draw.Rectangle(0, 0, SoftLength, SoftWidth)
-            Draw.Text(CStr(idCurrentModuleMainForm), CSng((SoftLength / 2)), CSng((SoftWidth / 2)))
+            Draw.Text(CStr(idCurrentModuleMainForm), SoftLength / 2, SoftWidth / 2)
 
             PictureBox1.Invalidate()
 
@@ -113,7 +113,7 @@ Partial Public Class VIPMainForm
             Draw.lineWidth = 3
 
             Draw.Rectangle(0, 0, SoftLength, SoftWidth)
-            Draw.Text(CStr(idCurrentModuleMainForm), CSng((SoftLength / 2)), CSng((SoftWidth / 2)))
+            Draw.Text(CStr(idCurrentModuleMainForm), SoftLength / 2, SoftWidth / 2)
 
             PictureBox1.Invalidate()
 

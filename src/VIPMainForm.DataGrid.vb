@@ -283,8 +283,6 @@ Partial Public Class VIPMainForm
         DrawModule()
     End Sub
 
-    Private a As Char()
-
     ''' <summary>
     ''' Hover help and banner for the module grid. Row and column are shifted to one-based here. The
     ''' header row (RowIndex -1) becomes 0, and the Case numbers are one higher than in the click

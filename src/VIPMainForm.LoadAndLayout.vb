@@ -5,8 +5,6 @@ Imports VB = Microsoft.VisualBasic
 Partial Public Class VIPMainForm
     Inherits System.Windows.Forms.Form
 
-    Private CharBuffer As Char()
-
 #Region "Windows Form Designer generated code "
 #End Region
 

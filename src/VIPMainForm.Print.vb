@@ -189,9 +189,9 @@ Partial Public Class VIPMainForm
             RalbeVoOrder = (-1)
         ElseIf ValidateNumeric(ComboBoxSeed.Text) And Val(ComboBoxSeed.Text) > 0 And Val(ComboBoxSeed.Text) <= 2 * Nblocks Then
             ' Values 1..2*Nblocks select the item with that index. Any other text selects index 0.
-            ComboBoxSeed.SelectedIndex() = CInt(Val(ComboBoxSeed.Text))
+            ComboBoxSeed.SelectedIndex = CInt(Val(ComboBoxSeed.Text))
         Else
-            ComboBoxSeed.SelectedIndex() = (0)
+            ComboBoxSeed.SelectedIndex = (0)
         End If
     End Sub
 
