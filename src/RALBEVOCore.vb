@@ -122,7 +122,6 @@ Module RALBEVOCore
     Private Declare Function SearchTreeForFile Lib "ImageHlp.dll" (ByVal lpRoot As String, ByVal lpInPath As String, ByVal lpOutPath As String) As Long
 
     Public IBUS As Integer, IOVR As Integer, Disjoint As Integer
-    Public Tmp1 As Single, Tmp2 As Single, Tmp3 As Single
     Public Str1 As String, Str2 As String, Str3 As String
     Public MinAspect As Single, MaxAspect As Single
 
