@@ -262,20 +262,20 @@ Public Class VIPMatrix
         JCol = DataGridView2.CurrentCell.ColumnIndex
         IRow = DataGridView2.CurrentCell.RowIndex
         Cel = DataGridView2.CurrentCell
-        Val1 = (Val(Cel.Value))
+        Val1 = Val(Cel.Value)
         If CheckBox1.Checked = True Then
             ' The grid indexer takes (column, row), so passing (IRow, JCol) addresses the mirrored
             ' cell at row JCol, column IRow.
             Cel = DataGridView2(IRow, JCol)
-            Cel.Value = (Str(Val1))
+            Cel.Value = Str(Val1)
         End If
     End Sub
     Private Sub DataGridView2_CellMouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles DataGridView2.CellMouseDown
-        Dim Celx As DataGridViewCell
+        Dim MirrorCell As DataGridViewCell
         Dim Cel As DataGridViewCell
         Dim IRow, JCol As Integer
-        IRow = Val(e.RowIndex)
-        JCol = Val(e.ColumnIndex)
+        IRow = e.RowIndex
+        JCol = e.ColumnIndex
 
         If IRow < 0 Or JCol < 0 Then Exit Sub
 
@@ -291,8 +291,8 @@ Public Class VIPMatrix
         ' ConSym is kept equal to CheckBox1 by CheckBox1_CheckedChanged, so the mirrored cell is
         ' highlighted too.
         If ConSym = True Then
-            Celx = DataGridView2.Rows(JCol).Cells(IRow)
-            Celx.Style.BackColor = Color.LightSkyBlue
+            MirrorCell = DataGridView2.Rows(JCol).Cells(IRow)
+            MirrorCell.Style.BackColor = Color.LightSkyBlue
         End If
 
     End Sub
@@ -301,11 +301,11 @@ Public Class VIPMatrix
         ' Colours are reset only after a mouse-down on a cell.
         If MouseDownOK = False Then Exit Sub
 
-        Dim Celx As DataGridViewCell
+        Dim MirrorCell As DataGridViewCell
         Dim Cel As DataGridViewCell
         Dim IRow, JCol As Integer
-        IRow = Val(e.RowIndex)
-        JCol = Val(e.ColumnIndex)
+        IRow = e.RowIndex
+        JCol = e.ColumnIndex
         If IRow < 0 Or JCol < 0 Then Exit Sub
 
         Cel = DataGridView2.Rows(e.RowIndex).Cells(e.ColumnIndex)
@@ -314,8 +314,8 @@ Public Class VIPMatrix
         Cel.Selected = False
 
         If ConSym = True Then
-            Celx = DataGridView2.Rows(JCol).Cells(IRow)
-            Celx.Style.BackColor = Me.DataGridView2.BackgroundColor
+            MirrorCell = DataGridView2.Rows(JCol).Cells(IRow)
+            MirrorCell.Style.BackColor = Me.DataGridView2.BackgroundColor
         End If
         ' A diagonal cell keeps the gray that GrayDiagonalCells gives it.
         If IRow = JCol Then Cel.Style.BackColor = Color.LightGray
@@ -325,22 +325,16 @@ Public Class VIPMatrix
     End Sub
     Private Sub DataGridView2_CellMouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles DataGridView2.CellMouseMove
         Dim IRow, JCol As Integer
-        IRow = Val(e.RowIndex)
-        JCol = Val(e.ColumnIndex)
+        IRow = e.RowIndex
+        JCol = e.ColumnIndex
 
         If IRow < 0 Or JCol < 0 Then Exit Sub
 
-        Dim Cel0 As String
-        Cel0 = CStr(e.RowIndex + 1)
-        Dim Cel1 As String
-        Cel1 = CStr(e.ColumnIndex + 1)
-        Dim str As String
-        str = MatrixType + " Matrix Element: " + ConTip + Cel0 + "," + Cel1 + ")"
-        Label2.Text = str
+        Label2.Text = MatrixType + " Matrix Element: " + ConTip + CStr(e.RowIndex + 1) + "," + CStr(e.ColumnIndex + 1) + ")"
     End Sub
     Private Sub DataGridView2_CellMouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles DataGridView2.CellMouseUp
         Dim Cel As DataGridViewCell = DataGridView2.CurrentCell() 'S or numberLabel
-        Dim Celx As DataGridViewCell
+        Dim MirrorCell As DataGridViewCell
         Dim IRow, JCol As Integer
         Dim Val1 As Single
 
@@ -379,8 +373,8 @@ Public Class VIPMatrix
                     If CheckBox1.Checked = True Then
                         ' The (column, row) indexer with swapped arguments targets the mirrored
                         ' cell.
-                        Celx = DataGridView2(IRow, JCol)
-                        Celx.Value = (Str(Val1))
+                        MirrorCell = DataGridView2(IRow, JCol)
+                        MirrorCell.Value = Str(Val1)
                     End If
 
                 Else
@@ -557,7 +551,7 @@ ImportError:
         Dim Val1 As Single
         JCol = DataGridView2.CurrentCell.ColumnIndex
         IRow = DataGridView2.CurrentCell.RowIndex
-        Val1 = (Val(Cel.Value))
+        Val1 = Val(Cel.Value)
 
         ' Arrow and Tab keys open the new cell for editing unless it is on the diagonal.
         If (e.KeyData = Keys.Down Or e.KeyData = Keys.Up Or e.KeyData = Keys.Right Or e.KeyData = Keys.Left Or e.KeyData = Keys.Tab) And JCol <> IRow Then
@@ -567,9 +561,9 @@ ImportError:
         ' Copies the current value to the mirrored cell after every key release while symmetry is
         ' on.
         If CheckBox1.Checked = True Then
-            Dim Celx As DataGridViewCell
-            Celx = DataGridView2(IRow, JCol)
-            Celx.Value = (Str(Val1))
+            Dim MirrorCell As DataGridViewCell
+            MirrorCell = DataGridView2(IRow, JCol)
+            MirrorCell.Value = Str(Val1)
         End If
 
     End Sub

@@ -157,7 +157,7 @@ Public Class VIPModulePreferences
     Private Sub comboSameSize_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles comboSameSize.TextChanged
         'This reads the data for the module to be copied and fills in the "similar as" selected module properties
         Dim index As Integer = Val(comboSameSize.Text)
-        Dim Index1 As Integer
+        Dim DiscreteSetID As Integer
         ' Val of an empty or non-numeric text is 0, so clearing the combo elsewhere lands here.
         ' With same-size checked, an entry outside 1..Nblocks is replaced by Nblocks, and that
         ' assignment fires this handler again. Otherwise the text is cleared.
@@ -192,13 +192,13 @@ Public Class VIPModulePreferences
             groupHardModuleData.Enabled = False
             groupSoftModuleData.Enabled = True
             textModuleArea.Enabled = False
-            textModuleArea.Text = (RALBEVOCore.BlocksDat(index, 9))
+            textModuleArea.Text = RALBEVOCore.BlocksDat(index, 9)
             RadioContinuousAr.Enabled = False
             RadioDiscreteAR.Enabled = False
             ' Column 12 is the discrete AR set ID, and any value above 0 means discrete AR.
             ' Otherwise columns 10 and 11 give the AR bounds and column 9 the area.
-            Index1 = RALBEVOCore.BlocksDat(index, 12)
-            If Index1 > 0 Then
+            DiscreteSetID = RALBEVOCore.BlocksDat(index, 12)
+            If DiscreteSetID > 0 Then
                 RadioDiscreteAR.Checked = True
                 ButtonGenerateARSet.Visible = True
                 textMinAR.Visible = False
@@ -221,8 +221,8 @@ Public Class VIPModulePreferences
                 textMaxAR.Visible = True
                 textMinAR.Enabled = False
                 textMaxAR.Enabled = False
-                textMinAR.Text = (RALBEVOCore.BlocksDat(index, 10))
-                textMaxAR.Text = (RALBEVOCore.BlocksDat(index, 11))
+                textMinAR.Text = RALBEVOCore.BlocksDat(index, 10)
+                textMaxAR.Text = RALBEVOCore.BlocksDat(index, 11)
             End If
         End If
 
