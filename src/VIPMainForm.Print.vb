@@ -176,7 +176,7 @@ Partial Public Class VIPMainForm
     Private Sub ComboBoxSeed_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ComboBoxSeed.SelectedIndexChanged
         ' A cleared selection falls back to index 0. As a result, RalbeVoOrder never becomes -1
         ' through this handler.
-        If ComboBoxSeed.SelectedIndex() < 0 Then ComboBoxSeed.SelectedIndex = (0)
+        If ComboBoxSeed.SelectedIndex() < 0 Then ComboBoxSeed.SelectedIndex = 0
         RalbeVoOrder = ComboBoxSeed.SelectedIndex
     End Sub
 
@@ -191,7 +191,7 @@ Partial Public Class VIPMainForm
             ' Values 1..2*Nblocks select the item with that index. Any other text selects index 0.
             ComboBoxSeed.SelectedIndex = CInt(Val(ComboBoxSeed.Text))
         Else
-            ComboBoxSeed.SelectedIndex = (0)
+            ComboBoxSeed.SelectedIndex = 0
         End If
     End Sub
 
