@@ -176,7 +176,7 @@ Partial Public Class VIPMainForm
     Private Sub ComboBoxSeed_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ComboBoxSeed.SelectedIndexChanged
         ' A cleared selection falls back to index 0. As a result, RalbeVoOrder never becomes -1
         ' through this handler.
-        If ComboBoxSeed.SelectedIndex() < 0 Then ComboBoxSeed.SelectedIndex = 0
+        If ComboBoxSeed.SelectedIndex < 0 Then ComboBoxSeed.SelectedIndex = 0
         RalbeVoOrder = ComboBoxSeed.SelectedIndex
     End Sub
 
