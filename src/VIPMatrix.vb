@@ -1,4 +1,3 @@
-
 ''' <summary>
 ''' Dialog that edits one of the shared flow, unit-cost or cost matrices through a grid. Grid rows
 ''' and columns are 0-based, while the shared matrices are indexed from 1 to Nblocks.
